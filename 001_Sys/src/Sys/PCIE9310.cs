@@ -162,6 +162,13 @@ namespace Sys
         public const uint ERROR_NO_AVAILABLE_SAMPS = 0xE0000001;
         public const uint ERROR_TASK_FAIL = 0xE0000002;
         public const uint ERROR_RATE_OVER_RANGE = 0xE0000003;
+
+        public enum PCIE9310_AO_SAMPLE_MODE { AO_MODE_FIFO = PCIE9310_AO_SAMPMODE_CONTINUOUS }
+        public enum PCIE9310_AO_CLOCK_SOURCE { AO_CLOCK_ONBOARD = PCIE9310_AIO_CLKSRC_LOCAL }
+        public enum PCIE9310_AO_CLOCK_OUTPUT { AO_CLOCK_OUTPUT_NONE = PCIE9310_AIO_CLKOUT_DISABLE }
+        public enum PCIE9310_AO_TRIGGER_DIR { AO_TRIGGER_INPUT = PCIE9310_PORT_DIR_IN }
+        public enum PCIE9310_PFI_CHANNEL { PFI2 = PCIE9310_AIO_DTRIG_PFI02 }
+        public enum PCIE9310_TRIGGER_SENSITIVITY { AO_TRIGGER_RISING = PCIE9310_AO_TRIGDIR_RISING }
        /*******************PCIE9310 设备控制函数 ******/
         [DllImport(@"PCIE9310_32.DLL", EntryPoint = "PCIE9310_DEV_Create")]
         public static extern IntPtr PCIE9310_DEV_Create(int DeviceLgcID);

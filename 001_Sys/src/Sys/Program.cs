@@ -12,6 +12,10 @@ namespace Sys
         public const uint WRITE_SIZE = 4096;
         static public PCIE9310.PCIE9310_AO_PARAM AOParam;
         static public PCIE9310.PCIE9310_AO_STATUS AOStatus;
+        static public AGPRS1081.THREAD_DATA ThreadData;
+        static public sbyte[] chIPAddr = new sbyte[16];
+        static public float[] sData = new float[8];
+        static public byte[] byData = new byte[8];
         [DllImport("msvcrt.dll")]
         public static extern Int32 _getch();
         [DllImport("msvcrt.dll")]

@@ -16,10 +16,10 @@ public class Pci2326Tests
             seen = run.WaitFor("Press ESC to quit");
             for (var i = 0; i < 8; i++)
                 Assert.Contains("DI" + i + " = " + (i % 2 == 1 ? "On" : "Off"), seen);
-            Assert.Contains("DO0=0 DO1=1 DO2=0 DO3=1 DO4=0 DO5=1 DO6=0 DO7=1", run.Errors);
             run.Type("\x1b");
             Assert.Equal(0, run.Exit());
             Assert.DoesNotContain("Error", run.Output);
+            Assert.Contains("DO0=0 DO1=1 DO2=0 DO3=1 DO4=0 DO5=1 DO6=0 DO7=1", run.Errors);
         }
     }
 }

@@ -44,7 +44,7 @@ sealed class Run : IDisposable
     /// <summary>Waits until the program has printed text the given number of times in all.</summary>
     public string WaitFor(string text, int times = 1)
     {
-        for (var waited = 0; ; waited += 20)
+        for (var clock = Stopwatch.StartNew(); ;)
         {
             var exited = process.HasExited;
             if (exited)
@@ -55,7 +55,7 @@ sealed class Run : IDisposable
                 count++;
             if (count >= times)
                 return seen;
-            if (exited || waited > 30000)
+            if (exited || clock.ElapsedMilliseconds > 30000)
                 break;
             Thread.Sleep(20);
         }

@@ -4,14 +4,19 @@
 #include <stdint.h>
 #include <stdio.h>
 
+static int open_;
+
 intptr_t CPCI8302_CreateDevice(int id)
 {
-    return id == 0 ? 1 : -1;
+    if (id != 0)
+        return -1;
+    open_ = 1;
+    return 1;
 }
 
 int CPCI8302_WriteDeviceDA(intptr_t h, int range, int16_t code, int channel)
 {
-    if (h != 1 || channel < 0 || channel > 3 || range < 0 || range > 5 || code < 0 || code > 4095)
+    if (!open_ || h != 1 || channel < 0 || channel > 3 || range < 0 || range > 5 || code < 0 || code > 4095)
         return 0;
     fprintf(stderr, "CPCI8302 DA: channel %d range %d code %d\n", channel, range, code);
     return 1;

@@ -1,6 +1,7 @@
 /* Stand-in for the PCI2326 digital I/O card's driver library, PCI2326_32.DLL, with the functions
    that 003's program calls. There is one card, device 0; its DI lines are wired to its DO lines,
    so DI n reads the DO n last set. */
+#include <stdint.h>
 #include <stdio.h>
 #include <string.h>
 
@@ -9,9 +10,9 @@
 static int open_;
 static unsigned char lines[LINES];
 
-static int known(long h) { return open_ && h == 1; }
+static int known(intptr_t h) { return open_ && h == 1; }
 
-long PCI2326_CreateDevice(int id)
+intptr_t PCI2326_CreateDevice(int id)
 {
     if (id != 0)
         return -1;
@@ -19,7 +20,7 @@ long PCI2326_CreateDevice(int id)
     return 1;
 }
 
-int PCI2326_ReleaseDevice(long h)
+int PCI2326_ReleaseDevice(intptr_t h)
 {
     if (!known(h))
         return 0;
@@ -28,7 +29,7 @@ int PCI2326_ReleaseDevice(long h)
 }
 
 /* pDOSts holds one byte a line, DO0 first: nonzero sets it. */
-int PCI2326_SetDeviceDO(long h, const unsigned char *pDOSts)
+int PCI2326_SetDeviceDO(intptr_t h, const unsigned char *pDOSts)
 {
     int i;
     if (!known(h))
@@ -42,7 +43,7 @@ int PCI2326_SetDeviceDO(long h, const unsigned char *pDOSts)
     return 1;
 }
 
-int PCI2326_GetDeviceDI(long h, unsigned char *pDISts)
+int PCI2326_GetDeviceDI(intptr_t h, unsigned char *pDISts)
 {
     if (!known(h))
         return 0;

@@ -18,16 +18,19 @@ Public Class Form1Tests
         Dim saved = dup(2)
         Using file As New FileStream(received, FileMode.Create)
             dup2(CInt(file.SafeFileHandle.DangerousGetHandle()), 2)
-            Using form As New Sys.Form1()
-                form.Show()
-                CType(form.Controls("SelectOutputRange"), ComboBox).SelectedIndex = range
-                CType(form.Controls("DAChannel"), ComboBox).SelectedIndex = channel
-                form.Controls("TextBox_MV").Text = mV
-                CType(form.Controls("Button_Start"), Button).PerformClick()
-                Assert.Equal(code.ToString(), form.Controls("TextBox2").Text)
-            End Using
-            dup2(saved, 2)
-            close(saved)
+            Try
+                Using form As New Sys.Form1()
+                    form.Show()
+                    CType(form.Controls("SelectOutputRange"), ComboBox).SelectedIndex = range
+                    CType(form.Controls("DAChannel"), ComboBox).SelectedIndex = channel
+                    form.Controls("TextBox_MV").Text = mV
+                    CType(form.Controls("Button_Start"), Button).PerformClick()
+                    Assert.Equal(code.ToString(), form.Controls("TextBox2").Text)
+                End Using
+            Finally
+                dup2(saved, 2)
+                close(saved)
+            End Try
         End Using
         Assert.Contains($"channel {channel} range {range} code {code}", File.ReadAllText(received))
     End Sub

@@ -141,7 +141,12 @@ namespace Sys
 		public static extern int PCI2361_WritePortULong (IntPtr hDevice, ref byte nPort, UInt32 Value);
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_ReadPortByte")]
-		public static extern IntPtr PCI2361_ReadPortByte (IntPtr hDevice, ref byte nPort);
+		private static extern byte PCI2361_ReadPortByteNative (IntPtr hDevice, ref byte nPort);
+
+		public static IntPtr PCI2361_ReadPortByte (IntPtr hDevice, ref byte nPort)
+		{
+			return (IntPtr)PCI2361_ReadPortByteNative(hDevice, ref nPort);
+		}
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_ReadPortWord")]
 		public static extern int PCI2361_ReadPortWord (IntPtr hDevice, ref byte nPort);

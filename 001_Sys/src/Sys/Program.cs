@@ -29,7 +29,7 @@ namespace Sys
         static void Main(string[] args)
         {
             // 设置AO参数
-            AOParam.CHParam = new PCIE9310.PCIE9310_AO_CH_PARAM[32];
+            AOParam.CHParam = new PCIE9310.PCIE9310_AO_CH_PARAM[PCIE9310.PCIE9310_AO_MAX_CHANNELS];
             IntPtr hDevice;
             // 131072 = 32 channels × 4096 samples, enough for one write at WRITE_SIZE. Never
             // filled, so every channel outputs the zero code.
@@ -52,7 +52,7 @@ namespace Sys
             }
 
             // 设置输出通道
-            for (i = 0; i < 32; i++)
+            for (i = 0; i < PCIE9310.PCIE9310_AO_MAX_CHANNELS; i++)
             {
                 AOParam.CHParam[i].bChannelEn = 1;
                 AOParam.CHParam[i].nSampleRange = 0;
@@ -65,7 +65,7 @@ namespace Sys
             AOParam.nSampleMode = (uint)PCIE9310.PCIE9310_AO_SAMPLE_MODE.AO_MODE_FIFO;
             // Regeneration off, so the card does not repeat old data and the loop below must keep
             // refilling the buffer.
-            AOParam.bRegenModeEn = (uint)0;
+            AOParam.bRegenModeEn = 0;
             AOParam.nSampsPerChan = WRITE_SIZE;
             AOParam.nClockSource = (uint)PCIE9310.PCIE9310_AO_CLOCK_SOURCE.AO_CLOCK_ONBOARD;
             AOParam.nClockOutput = (uint)PCIE9310.PCIE9310_AO_CLOCK_OUTPUT.AO_CLOCK_OUTPUT_NONE;
@@ -103,7 +103,7 @@ namespace Sys
             // Read back after VerifyParam and InitTask, which may have changed the requested
             // count.
             nSampsPerChan = AOParam.nSampsPerChan;
-            for (i = 0; i < 32; i++)
+            for (i = 0; i < PCIE9310.PCIE9310_AO_MAX_CHANNELS; i++)
             {
                 AOParam.CHParam[i].bChannelEn = 1;
                 AOParam.CHParam[i].nSampleRange = 0;
@@ -161,7 +161,7 @@ namespace Sys
                         }
 
                         // 写入电压波形数据
-                        if (!PCIE9310.PCIE9310_AO_WriteBinary(hDevice, pWriteBuf, nSampsPerChan, ref nSampsPerChanWritten, ref nSoftBufSize, 10))
+                        if (!PCIE9310.PCIE9310_AO_WriteBinary(hDevice, pWriteBuf, nSampsPerChan, ref nSampsPerChanWritten, ref nSoftBufSize, fTimeout))
                         {
                             Console.WriteLine("AO_WriteBinary Error...\n");
                             _getch();

@@ -141,6 +141,7 @@ namespace Sys
 	/// This struct declares the same fields as DEVICE_NET_INFOA and is passed to the W entry
 	/// points.
 	/// </summary>
+	[StructLayout(LayoutKind.Sequential, CharSet=CharSet.Unicode)]
 	public struct DEVICE_NET_INFOW
 	{
 	    //设备的IP信息，最长16字节

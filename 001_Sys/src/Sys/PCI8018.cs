@@ -1,5 +1,6 @@
 using System;
 using System.Runtime.InteropServices;
+using System.Text;
 
 namespace Sys
 {
@@ -311,7 +312,7 @@ namespace Sys
         public static extern bool PCI8018_GetDeviceAddr(IntPtr hDevice, ref uint LinearAddr, ref uint PhysAddr, int RegisterID);
 
         [DllImport("PCI8018_32.DLL")]
-        public static extern bool PCI8018_GetDeviceBar(IntPtr hDevice, uint pulPCIBar);
+        public static extern bool PCI8018_GetDeviceBar(IntPtr hDevice, uint[] pulPCIBar);
 
         [DllImport("PCI8018_32.DLL")]
         public static extern bool PCI8018_GetDevVersion(IntPtr hDevice, ref uint pulFmwVersion, ref uint pulDriverVersion);
@@ -389,7 +390,7 @@ namespace Sys
 
         // thread functions
         [DllImport("PCI8018_32.DLL")]
-        public static extern bool PCI8018_CreateVBThread(ref IntPtr hThread, string StartThread);
+        public static extern bool PCI8018_CreateVBThread(ref IntPtr hThread, IntPtr StartThread);
 
         [DllImport("PCI8018_32.DLL")]
         public static extern bool PCI8018_TerminateVBThread(IntPtr hThreadIntPtr);
@@ -408,10 +409,10 @@ namespace Sys
         public static extern bool PCI8018_SaveParaString(IntPtr hDevice, string strParaName, string strParaVal);
 
         /// <summary>
-        /// strParaVal is passed as an immutable string, so any text the driver writes into it is
-        /// not visible to the managed caller.
+        /// strParaVal is a caller-allocated buffer that receives the loaded text; its capacity must
+        /// be large enough for the stored value.
         /// </summary>
         [DllImport("PCI8018_32.DLL")]
-        public static extern bool PCI8018_LoadParaString(IntPtr hDevice, string strParaName, string strParaVal, string strDefaultVal);
+        public static extern bool PCI8018_LoadParaString(IntPtr hDevice, string strParaName, StringBuilder strParaVal, string strDefaultVal);
     }
 }

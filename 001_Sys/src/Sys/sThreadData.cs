@@ -127,10 +127,9 @@ namespace Sys
                     {
                         for (int i = 0; i < ChN; i++)
                         {
-                            // The custom format uses the same pattern for positive, negative and
-                            // zero values, so negative readings print without a minus sign. For
-                            // example, -1.234 is shown as 1.23.
-                            str = Program.sData[i].ToString("0.00;0.00;0.00");
+                            // The custom format gives negative values their own pattern with a
+                            // minus sign. For example, -1.234 is shown as -1.23.
+                            str = Program.sData[i].ToString("0.00;-0.00;0.00");
                             System.Console.WriteLine("CH{0}={1}", (int)i, str);
                         }
                         System.Console.WriteLine("\nPlease Input:");

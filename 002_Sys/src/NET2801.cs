@@ -93,6 +93,7 @@ namespace Sys
 			public ushort wTCPPort;
 		}
 		//DEVICE_NET_INFO设备网络属性结构，可用于转换IP地址与字符串
+		[StructLayout(LayoutKind.Sequential, CharSet = CharSet.Unicode)]
 		public struct DEVICE_NET_INFOW
 		{
 			/// <summary>
@@ -174,7 +175,7 @@ namespace Sys
 		//创建设备对象ANSI版本
 		public static extern IntPtr NET2801_CreateDeviceA(string strIPAddr, Int32 lPort, Int32 lSendTimeout, Int32 lRecvTimeout);
 
-		[DllImport("NET2801_64.DLL")]
+		[DllImport("NET2801_64.DLL", CharSet = CharSet.Unicode)]
 		//创建设备对象UNICODE版本
 		public static extern IntPtr NET2801_CreateDeviceW(string strIPAddr, Int32 lPort, Int32 lSendTimeout, Int32 lRecvTimeout);
 

@@ -230,7 +230,7 @@ namespace Sys
 		 public static extern bool PCI8018_GetDeviceAddr(System.IntPtr hDevice, ref uint LinearAddr, ref uint PhysAddr, int RegisterID) ;
 		
 		 [DllImport("PCI8018_64.DLL")]
-		 public static extern bool PCI8018_GetDeviceBar(System.IntPtr hDevice, uint pulPCIBar) ;
+		 public static extern bool PCI8018_GetDeviceBar(System.IntPtr hDevice, uint[] pulPCIBar) ;
 		
 		 [DllImport("PCI8018_64.DLL")]
 		 public static extern bool PCI8018_GetDevVersion(System.IntPtr hDevice, ref uint pulFmwVersion, ref uint pulDriverVersion) ;
@@ -317,7 +317,7 @@ namespace Sys
 		 /// PCI8018_TerminateVBThread.
 		 /// </summary>
 		 [DllImport("PCI8018_64.DLL")]
-		 public static extern bool PCI8018_CreateVBThread(ref System.IntPtr hThread, string StartThread) ;
+		 public static extern bool PCI8018_CreateVBThread(ref System.IntPtr hThread, System.IntPtr StartThread) ;
 		
 		 [DllImport("PCI8018_64.DLL")]
 		 public static extern bool PCI8018_TerminateVBThread(System.IntPtr hThreadIntPtr) ;
@@ -336,7 +336,7 @@ namespace Sys
 		 public static extern bool PCI8018_SaveParaString(System.IntPtr hDevice, string strParaName, string strParaVal) ;
 		
 		 [DllImport("PCI8018_64.DLL")]
-		 public static extern bool PCI8018_LoadParaString(System.IntPtr hDevice, string strParaName, string strParaVal, string strDefaultVal) ;
+		 public static extern bool PCI8018_LoadParaString(System.IntPtr hDevice, string strParaName, System.Text.StringBuilder strParaVal, string strDefaultVal) ;
 		
     }
 }

@@ -355,7 +355,7 @@ namespace  Sys
 		extern static public Int32 PCIE9676_GetDeviceDI( IntPtr hDevice, [Out, MarshalAs(UnmanagedType.LPArray,SizeParamIndex =1 )] Byte[] bDISts );
 
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_SetDeviceDO( IntPtr hDevice, [MarshalAs(UnmanagedType.LPArray, ArraySubType = UnmanagedType.U2, SizeParamIndex =1)] Byte[] bDOSts );
+		extern static public Int32 PCIE9676_SetDeviceDO( IntPtr hDevice, [MarshalAs(UnmanagedType.LPArray, ArraySubType = UnmanagedType.U1, SizeParamIndex =1)] Byte[] bDOSts );
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
 		extern static public Int32 PCIE9676_RetDeviceDO( IntPtr hDevice, [Out, MarshalAs(UnmanagedType.LPArray,SizeParamIndex =1 )] Byte[] bDOSts );
 

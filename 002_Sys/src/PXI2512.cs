@@ -50,7 +50,7 @@ namespace Sys
 		public static extern bool PXI2512_WriteRegisterByte(IntPtr hDevice, uint LinearAddr, uint OffsetBytes, byte Value);
 
 		// Token: 0x060002B1 RID: 689
-		[System.Runtime.InteropServices.DllImport("PXI2512_64.DLL")]
+		[System.Runtime.InteropServices.DllImport("PXI2512_64.DLL", EntryPoint = "PXI2512_WriteRegisterWord")]
 		public static extern bool PXI2512_WriteRegisterByte(IntPtr hDevice, uint LinearAddr, uint OffsetBytes, ushort Value);
 
 		// Token: 0x060002B2 RID: 690

@@ -155,7 +155,7 @@ Module CPCI8302
     Declare Function CPCI8302_ResetParaAD Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByRef pADPara As CPCI8302_PARA_AD) As Boolean
     Declare Function CPCI8302_WriteDeviceDA Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByVal OutputRange As Integer, ByVal nDADataa As Int16, ByVal nDAChannel As Integer) As Boolean
 
-    Declare Function CPCI8302_GetDeviceBar Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByVal pulPCIBar As Int64) As Boolean
+    Declare Function CPCI8302_GetDeviceBar Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByRef pulPCIBar As Int64) As Boolean
     Declare Function CPCI8302_GetDevVersion Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Boolean
     Declare Function CPCI8302_WriteRegisterByte Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByVal LinearAddr As Int64, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
     Declare Function CPCI8302_WriteRegisterWord Lib "CPCI8302_32" (ByVal hDevice As IntPtr, ByVal LinearAddr As Int64, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean

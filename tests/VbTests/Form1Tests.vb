@@ -12,6 +12,7 @@ Public Class Form1Tests
     <InlineData(0, 1, "2500", 2048)>
     <InlineData(3, 2, "-5000", 0)>
     <InlineData(1, 3, "12000", 4095)>
+    <InlineData(0, 0, "50000", 4095)>
     Public Sub StartWritesAndShowsTheCodeOfTheVoltageInTheRange(range As Integer, channel As Integer, mV As String, code As Integer)
         ' The stand-in reports on standard error, which is this process's: it goes to a file meanwhile.
         Dim received = Path.GetTempFileName()

@@ -35,21 +35,21 @@ Module PCI2303
     Public Declare Function PCI2303_WriteDeviceProDA Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal nDAData As Integer, ByVal nDAChannel As Integer) As Boolean
 
     '*** PCI Area Definition ***
-    Public Declare Function PCI2303_GetDeviceBar Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByRef pbPCIBar As Long) As Object
+    Public Declare Function PCI2303_GetDeviceBar Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPCIBar As Integer()) As Boolean
 
     '*** Write Area Definition ***
-    Public Declare Function PCI2303_WritePortByte Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Long, ByVal Value As Byte) As Boolean
-    Public Declare Function PCI2303_WritePortWord Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Long, ByVal Value As UInt16) As Boolean
+    Public Declare Function PCI2303_WritePortByte Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Integer, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI2303_WritePortWord Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Integer, ByVal Value As UInt16) As Boolean
     ''' <summary>
-    ''' ULong in these names means a 32-bit value, while the Long port argument is 64-bit in Visual
+    ''' ULong in these names means a 32-bit value, as does the Integer port argument in Visual
     ''' Basic.
     ''' </summary>
-    Public Declare Function PCI2303_WritePortULong Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Long, ByVal Value As UInt32) As Boolean
+    Public Declare Function PCI2303_WritePortULong Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Integer, ByVal Value As UInt32) As Boolean
 
     '*** Read Area Definition ***
-    Public Declare Function PCI2303_ReadPortByte Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Long) As Byte
-    Public Declare Function PCI2303_ReadPortWord Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Long) As UInt16
-    Public Declare Function PCI2303_ReadPortULong Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Long) As UInt32
+    Public Declare Function PCI2303_ReadPortByte Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Integer) As Byte
+    Public Declare Function PCI2303_ReadPortWord Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Integer) As UInt16
+    Public Declare Function PCI2303_ReadPortULong Lib "PCI2303_32" (ByVal hDevice As IntPtr, ByVal pbPort As Integer) As UInt32
 
 
 End Module

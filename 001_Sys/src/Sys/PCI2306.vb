@@ -468,7 +468,7 @@ Module PCI2306
     '
     '\endif
     ' ------------------------------------------------------
-    Public Declare Function PCI2306_GetDeviceAddr Lib "PCI2306_32" (ByVal hDevice As IntPtr, ByVal LinearAddr As Int64, ByVal PhysAddr As Int64, ByVal RegisterID As Int32) As Boolean
+    Public Declare Function PCI2306_GetDeviceAddr Lib "PCI2306_32" (ByVal hDevice As IntPtr, ByRef LinearAddr As Int64, ByRef PhysAddr As Int64, ByVal RegisterID As Int32) As Boolean
     ' ------------------------------------------------------
     '\if English
     ' Write port, as good as the direct driver port operation

@@ -32,17 +32,17 @@ Module PCI2312
     Public Declare Function PCI2312_ReleaseDeviceInt Lib "PCI2312_32" (ByVal hDevice As IntPtr) As Boolean
 
     ''' <summary>
-    ''' Long is 64 bits in VB.NET, so each pbPCIBar entry and every pPort argument below is passed
-    ''' as a 64-bit value.
+    ''' Long is 64 bits in VB.NET, so each pbPCIBar entry and every pPort argument below is declared
+    ''' as Integer and passed as a 32-bit value.
     ''' </summary>
-    Public Declare Function PCI2312_GetDeviceBar Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As Long) As Boolean
-    Public Declare Function PCI2312_WritePortByte Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Long, ByVal Value As Byte) As Boolean
-    Public Declare Function PCI2312_WritePortWord Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Long, ByVal Value As UInt16) As Boolean
-    Public Declare Function PCI2312_WritePortULong Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Long, ByVal Value As UInt32) As Boolean
+    Public Declare Function PCI2312_GetDeviceBar Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As Integer) As Boolean
+    Public Declare Function PCI2312_WritePortByte Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI2312_WritePortWord Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer, ByVal Value As UInt16) As Boolean
+    Public Declare Function PCI2312_WritePortULong Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer, ByVal Value As UInt32) As Boolean
 
-    Public Declare Function PCI2312_ReadPortByte Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Long) As Byte
-    Public Declare Function PCI2312_ReadPortWord Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Long) As UInt16
-    Public Declare Function PCI2312_ReadPortULong Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Long) As UInt32
+    Public Declare Function PCI2312_ReadPortByte Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer) As Byte
+    Public Declare Function PCI2312_ReadPortWord Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer) As UInt16
+    Public Declare Function PCI2312_ReadPortULong Lib "PCI2312_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer) As UInt32
 
 
     Public Declare Function PCI2312_CreateSystemEvent Lib "PCI2312_32" () As IntPtr

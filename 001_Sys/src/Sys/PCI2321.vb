@@ -74,14 +74,14 @@ Public Const PCI2321_INT2SRC_INCNT = &H2
     Declare Function PCI2321_GetDevVersion Lib "PCI2321_32" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 
 'Write value to device port
-    Declare Function PCI2321_WritePortByte Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Long, ByVal Value As Byte) As Boolean
-    Declare Function PCI2321_WritePortWord Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Long, ByVal Value As UShort) As Boolean
-    Declare Function PCI2321_WritePortULong Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Long, ByVal Value As UInteger) As Boolean
+    Declare Function PCI2321_WritePortByte Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Integer, ByVal Value As Byte) As Boolean
+    Declare Function PCI2321_WritePortWord Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Integer, ByVal Value As UShort) As Boolean
+    Declare Function PCI2321_WritePortULong Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Integer, ByVal Value As UInteger) As Boolean
 
 'Read value from device port
-    Declare Function PCI2321_ReadPortByte Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Long) As Byte
-    Declare Function PCI2321_ReadPortWord Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Long) As UShort
-    Declare Function PCI2321_ReadPortULong Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Long) As UInteger
+    Declare Function PCI2321_ReadPortByte Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Integer) As Byte
+    Declare Function PCI2321_ReadPortWord Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Integer) As UShort
+    Declare Function PCI2321_ReadPortULong Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPort As Integer) As UInteger
 
 'Create/Release System Event
     Declare Function PCI2321_CreateSystemEvent Lib "PCI2321_32" () As Integer

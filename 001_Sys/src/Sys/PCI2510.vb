@@ -408,7 +408,7 @@ Module PCI2510
     '清空设备的DO FIFO
     Public Declare Function PCI2510_ClrDOFIFO Lib "PCI2510_32" (ByVal hDevice As Integer) As Boolean
     ' 设置终端匹配 
-    Public Declare Function PCI2510_EnableDOTerminator Lib "PCI2510_32" (ByVal hDevice As Integer, ByRef bEnable As Boolean) As Boolean
+    Public Declare Function PCI2510_EnableDOTerminator Lib "PCI2510_32" (ByVal hDevice As Integer, ByVal bEnable As Boolean) As Boolean
     '-------------------------------------------------------------------------------'-------------------------------------------------------------------------------
     '-------------------------------------------------------------------------------'-------------------------------------------------------------------------------
     ' Function InitDeviceDO() declare:

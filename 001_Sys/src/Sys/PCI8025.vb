@@ -48,7 +48,7 @@ Module PCI8025
     '########################################################################
     ' AD functions
     Declare Function PCI8025_SetDevFrequencyAD Lib "PCI8025_32" (ByVal hDevice As IntPtr, ByVal nFrequency As Integer) As Boolean
-    Declare Function PCI8025_SetDevTrigSrcAD Lib "PCI8025_32" (ByVal hDevice As IntPtr, ByVal TriggerSource As Integer)
+    Declare Function PCI8025_SetDevTrigSrcAD Lib "PCI8025_32" (ByVal hDevice As IntPtr, ByVal TriggerSource As Integer) As Boolean
     Declare Function PCI8025_GetDevStatusAD Lib "PCI8025_32" (ByVal hDevice As IntPtr, ByRef pADStatus As PCI8025_STATUS_AD) As Boolean
     Declare Function PCI8025_GetDevTrigPosAD Lib "PCI8025_32" (ByVal hDevice As IntPtr, ByRef nTriggerPos As Long) As Boolean
     Declare Function PCI8025_ClearDevStatusAD Lib "PCI8025_32" (ByVal hDevice As IntPtr, ByVal bClrRamSwitch As Boolean, ByVal bClrOverflow As Boolean, ByVal bClrTrigFlag As Boolean) As Boolean

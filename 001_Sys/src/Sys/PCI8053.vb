@@ -202,7 +202,7 @@ Module PCI8053
     '//另外還可使用PCI8053_Demo.c中的set_DO函數
 
     '下列函式供調試時使用，用來設置和取值。
-    Declare Function PCI8053_GetDeviceBar Lib "PCI8053_32" Alias "PCI8053_GetDeviceBar" (ByVal hDevice As IntPtr, ByVal pulPCIBar As UInt32) As Integer
+    Declare Function PCI8053_GetDeviceBar Lib "PCI8053_32" Alias "PCI8053_GetDeviceBar" (ByVal hDevice As IntPtr, ByRef pulPCIBar As UInt32) As Integer
     Declare Function PCI8053_GetDevVersion Lib "PCI8053_32" Alias "PCI8053_GetDevVersion" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Boolean
 
     ''' <summary>

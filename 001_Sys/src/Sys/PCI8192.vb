@@ -143,7 +143,7 @@ End Structure
 	''' 64-bit values.
 	''' </summary>
 	Declare Function PCI8192_GetDeviceBar Lib "PCI8192_32"  (ByVal hDevice As IntPtr, ByRef pbPCIBar As Long) As Boolean
-	Declare Function PCI8192_WriteRegisterByte Lib "PCI8192_32"  (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
+	Declare Function PCI8192_WriteRegisterByte Lib "PCI8192_32"  (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
 	Declare Function PCI8192_WriteRegisterWord Lib "PCI8192_32"  (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As Integer) As Boolean
 	Declare Function PCI8192_WriteRegisterULong Lib "PCI8192_32"  (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As Integer) As Boolean
 	Declare Function PCI8192_ReadRegisterByte Lib "PCI8192_32"  (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32) As Byte

@@ -275,8 +275,12 @@ Module PCI8193
     '/////////////////////////////////////////////////////////////////
     '//                 定义事件相关的函数
     '/////////////////////////////////////////////////////////////////
-    Public Declare Function PCI8193_CreateSystemEvent Lib "PCI8193_32" _
-    (ByVal [void] As Object) As IntPtr
+    Private Declare Function PCI8193_CreateSystemEventNative Lib "PCI8193_32" _
+    Alias "PCI8193_CreateSystemEvent" () As IntPtr
+
+    Public Function PCI8193_CreateSystemEvent(ByVal [void] As Object) As IntPtr
+        Return PCI8193_CreateSystemEventNative()
+    End Function
 
     ''' <summary>
     ''' This frees the handle made by PCI8193_CreateSystemEvent.

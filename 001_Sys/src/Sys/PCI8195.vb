@@ -215,16 +215,16 @@ Module PCI8195
     Public Declare Function PCI8195_GetDevVersion Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 
     '' Register access method through Memory                    
-    Public Declare Function PCI8195_WriteRegisterByte Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
-    Public Declare Function PCI8195_WriteRegisterWord Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
-    Public Declare Function PCI8195_WriteRegisterULong Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI8195_WriteRegisterByte Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8195_WriteRegisterWord Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI8195_WriteRegisterULong Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     ''' <summary>
     ''' Unlike the register writes, these return the value read instead of a success flag.
     ''' </summary>
-    Public Declare Function PCI8195_ReadRegisterByte Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Byte
-    Public Declare Function PCI8195_ReadRegisterWord Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UShort
-    Public Declare Function PCI8195_ReadRegisterULong Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UInteger
+    Public Declare Function PCI8195_ReadRegisterByte Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Byte
+    Public Declare Function PCI8195_ReadRegisterWord Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UShort
+    Public Declare Function PCI8195_ReadRegisterULong Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UInteger
 
     '' Register access method through I/O Port
     Public Declare Function PCI8195_WritePortByte Lib "PCI8195_32" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As Byte) As Boolean

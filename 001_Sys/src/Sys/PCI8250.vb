@@ -50,20 +50,23 @@ Module PCI8250
     ''' </summary>
     Declare Function PCI8250_InitDeviceDA Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByRef pDAPara As PCI8250_DA_PARA, ByVal nDAChannel As Integer) As Boolean
     Declare Function PCI8250_WriteDeviceDA Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal nDAData As Integer, ByVal nDAChannel As Integer) As Boolean
-    Declare Function PCI8250_GetDeviceBar Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbPCIBar As Long) As Boolean
-    Declare Function PCI8250_WriteRegisterByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
-    Declare Function PCI8250_WriteRegisterWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
-    Declare Function PCI8250_WriteRegisterULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As UInt16) As Boolean
-    Declare Function PCI8250_ReadRegisterByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger) As Byte
-    Declare Function PCI8250_ReadRegisterWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger) As UInt16
-    Declare Function PCI8250_ReadRegisterULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger) As UInteger
-    Declare Function PCI8250_WritePortByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Long, ByVal Value As Byte) As Boolean
-    Declare Function PCI8250_WritePortWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Long, ByVal Value As UInteger) As Boolean
-    Declare Function PCI8250_WritePortULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Long, ByVal Value As UInteger) As Boolean
-    Declare Function PCI8250_ReadPortByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Long) As Byte
-    Declare Function PCI8250_ReadPortWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Long) As UInt16
-    Declare Function PCI8250_ReadPortULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Long) As UInteger
-    Declare Function PCI8250_CreateSystemEvent Lib "PCI8250_32" (ByVal [void] As Object) As Object
+    Declare Function PCI8250_GetDeviceBar Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As IntPtr) As Boolean
+    Declare Function PCI8250_WriteRegisterByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8250_WriteRegisterWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8250_WriteRegisterULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8250_ReadRegisterByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
+    Declare Function PCI8250_ReadRegisterWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInt16
+    Declare Function PCI8250_ReadRegisterULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
+    Declare Function PCI8250_WritePortByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer, ByVal Value As Byte) As Boolean
+    Declare Function PCI8250_WritePortWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8250_WritePortULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8250_ReadPortByte Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer) As Byte
+    Declare Function PCI8250_ReadPortWord Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer) As UInt16
+    Declare Function PCI8250_ReadPortULong Lib "PCI8250_32" (ByVal hDevice As IntPtr, ByVal pPort As Integer) As UInteger
+    Private Declare Function PCI8250_CreateSystemEventNative Lib "PCI8250_32" Alias "PCI8250_CreateSystemEvent" () As IntPtr
+    Public Function PCI8250_CreateSystemEvent(ByVal [void] As Object) As IntPtr
+        Return PCI8250_CreateSystemEventNative()
+    End Function
     Declare Function PCI8250_ReleaseSystemEvent Lib "PCI8250_32" (ByVal hEvent As IntPtr) As Boolean
 
 End Module

@@ -214,7 +214,7 @@ Module PCI8502
 	'PCI8502_PARA_AD *pADPara , the pointer to the parameters buffer.
 	'Returns    : bool.
 
-	Public Declare Function PCI8502_GetDeviceBar Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef pulPCIBar As SByte) As Boolean
+	Public Declare Function PCI8502_GetDeviceBar Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef pulPCIBar As Integer) As Boolean
 	'Description: Get the linear address from the memory of device, Defined in the configuration registery;
 	'Parameters : int, handle of the device.
 	'*pulPCIBar, indicates return unsigned long pointer that obtained from device, correspond to the PCI configuration registery.
@@ -225,7 +225,7 @@ Module PCI8502
 	'Parameters : int, handle of the device.
 	'Returns    : bool.
 
-	Public Declare Function PCI8502_WriteRegisterByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+	Public Declare Function PCI8502_WriteRegisterByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
 	'Description: Write a byte to the  Register of device;
 	'Parameters : int, handle of the device.
 	'LinearAddr, indicates the base linear address of the the pci device, obtained by 'PCI8502_GetDeviceBar'.
@@ -233,7 +233,7 @@ Module PCI8502
 	'Value, indicates the value will be written into the Register.
 	'Returns    : bool.
 
-	Public Declare Function PCI8502_WriteRegisterWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+	Public Declare Function PCI8502_WriteRegisterWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
 	'Description: Write a U16 to the  Register of device;
 	'Parameters : int, handle of the device.
 	'LinearAddr, indicates the base linear address of the the pci device, obtained by 'PCI8502_GetDeviceBar'.
@@ -241,23 +241,22 @@ Module PCI8502
 	'Value, indicates the value will be written into the Register.
 	'Returns    : bool.
 
-	Public Declare Function PCI8502_WriteRegisterUInt32 Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+	Public Declare Function PCI8502_WriteRegisterUInt32 Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
 	''' <summary>
 	''' Register reads hand back the register contents as the function result instead of a Boolean,
 	''' so these calls give no separate success indication.
 	''' </summary>
-	Public Declare Function PCI8502_ReadRegisterByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As Byte
+	Public Declare Function PCI8502_ReadRegisterByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As UInteger) As Byte
 
-	Public Declare Function PCI8502_ReadRegisterWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UShort
+	Public Declare Function PCI8502_ReadRegisterWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As UInteger) As UShort
 
-	Public Declare Function PCI8502_WriteRegisterULong Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UInteger
+	Public Declare Function PCI8502_WriteRegisterULong Lib "PCI8502_32" Alias "PCI8502_ReadRegisterULong" (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As UInteger) As UInteger
 
 	''' <summary>
-	''' Port writes take the port base ByRef, so the native side receives the address of the
-	''' caller's variable, not its value.
+	''' Port writes take the port base ByVal, so the native side receives the port number itself.
 	''' </summary>
-	Public Declare Function PCI8502_WritePortByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+	Public Declare Function PCI8502_WritePortByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
 	'Description: Write a byte to the Port of device;
 	'Parameters : int, handle of the device.
 	'nPort, indicates the io port or other sources read from PCI device configration register.
@@ -266,7 +265,7 @@ Module PCI8502
 	'Returns    : bool.
 
 
-	Public Declare Function PCI8502_WritePortWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+	Public Declare Function PCI8502_WritePortWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
 	'Description: Write a U16 to the Port of device;
 	'Parameters : int, handle of the device.
 	'nPort, indicates the io port or other sources read from PCI device configration register.
@@ -275,7 +274,7 @@ Module PCI8502
 	'Returns    : bool.
 
 
-	Public Declare Function PCI8502_WritePortUInt32 Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+	Public Declare Function PCI8502_WritePortUInt32 Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
 	'Description: Write a U32 to the Port of device;
 	'Parameters : int, handle of the device.
 	'nPort, indicates the io port or other sources read from PCI device configration register.
@@ -284,7 +283,7 @@ Module PCI8502
 	'Returns    : bool.
 
 
-	Public Declare Function PCI8502_ReadPortByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As Byte
+	Public Declare Function PCI8502_ReadPortByte Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal offserBytes As UInteger) As Byte
 	'Description: Read a Byte from the port of device;
 	'Parameters : int, handle of the device.
 	'nPort, indicates the io port or other sources read from PCI device configration register.
@@ -292,7 +291,7 @@ Module PCI8502
 	'Returns    : Byte.
 
 
-	Public Declare Function PCI8502_ReadPortWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UShort
+	Public Declare Function PCI8502_ReadPortWord Lib "PCI8502_32" (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal offserBytes As UInteger) As UShort
 	'Description: Read a U16 from the port of device;
 	'Parameters : int, handle of the device.
 	'nPort, indicates the io port or other sources read from PCI device configration register.
@@ -300,7 +299,7 @@ Module PCI8502
 	'Returns    : unsigned short.
 
 
-	Public Declare Function PCI8502_ReadRegisterULong Lib "PCI8502_32" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UInteger
+	Public Declare Function PCI8502_ReadRegisterULong Lib "PCI8502_32" Alias "PCI8502_ReadPortULong" (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal offserBytes As UInteger) As UInteger
 	'Description: Read a U32 from the port of device;
 	'Parameters : int, handle of the device.
 	'nPort, indicates the io port or other sources read from PCI device configration register.

@@ -71,7 +71,7 @@ Partial Module PCI8552
     '从寄存器中读取16位值
     Public Declare Function PCI8552_ReadRegisterWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32) As UInt16
     '从寄存器中读取UInt32位值
-    Public Declare Function PCI8552_WriteRegisterULong Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32) As UInt32
+    Public Declare Function PCI8552_WriteRegisterULong Lib "PCI8552_32" Alias "PCI8552_ReadRegisterULong" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32) As UInt32
 
     '写8位端口
     Public Declare Function PCI8552_WritePortByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32, ByVal Value As Byte) As Boolean
@@ -84,7 +84,7 @@ Partial Module PCI8552
     '从端口中读取16位值
     Public Declare Function PCI8552_ReadPortWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32) As UInt16
     '从端口中读取UInt32位值
-    Public Declare Function PCI8552_ReadRegisterULong Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32) As UInt32
+    Public Declare Function PCI8552_ReadRegisterULong Lib "PCI8552_32" Alias "PCI8552_ReadPortULong" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32) As UInt32
 
 
     ''' <summary>

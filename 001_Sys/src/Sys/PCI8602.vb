@@ -300,7 +300,7 @@ Module PCI8602   ' 集成所有API函数和结构体，不用建立类实例可�
     Public Const PCI8602_typeText As Integer = &H4000
 
     ' System events
-    Declare Function PCI8602_CreateSystemEvent Lib "PCI8602" Alias "PCI8602_CreateSystemEvent" () As IntPtr
+    Declare Function PCI8602_CreateSystemEvent Lib "PCI8602_32" Alias "PCI8602_CreateSystemEvent" () As IntPtr
     Declare Function PCI8602_ReleaseSystemEvent Lib "PCI8602_32" Alias "PCI8602_ReleaseSystemEvent" (ByVal hEvent As IntPtr) As Integer
 
     Public Const PCI8602_RESET_MODE_NEGATIVE As Integer = 0

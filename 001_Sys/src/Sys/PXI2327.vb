@@ -30,18 +30,18 @@ Module PXI2327
 	Public Declare Function PXI2327_GetDevVersion Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 	
 	''' <summary>
-	''' pbLinearAddr is ByRef, so the native side receives a pointer to the caller's UInteger, not
-	''' its value.
+	''' pbLinearAddr is ByVal, so the native side receives the caller's UInteger value itself, the
+	''' linear address from PXI2327_GetDeviceAddr.
 	''' </summary>
-	Public Declare Function PXI2327_WriteRegisterByte Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
-	Public Declare Function PXI2327_WriteRegisterWord Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
-	Public Declare Function PXI2327_WriteRegisterULong Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+	Public Declare Function PXI2327_WriteRegisterByte Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+	Public Declare Function PXI2327_WriteRegisterWord Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+	Public Declare Function PXI2327_WriteRegisterULong Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 	''' <summary>
 	''' These reads return the value itself and carry no success flag.
 	''' </summary>
-	Public Declare Function PXI2327_ReadRegisterByte Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Byte
-	Public Declare Function PXI2327_ReadRegisterWord Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UShort
-	Public Declare Function PXI2327_ReadRegisterULong Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UInteger
+	Public Declare Function PXI2327_ReadRegisterByte Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As Byte
+	Public Declare Function PXI2327_ReadRegisterWord Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UShort
+	Public Declare Function PXI2327_ReadRegisterULong Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInteger, ByVal OffsetBytes As UInteger) As UInteger
 	Public Declare Function PXI2327_WritePortByte Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As Byte) As Boolean
 	Public Declare Function PXI2327_WritePortWord Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As UShort) As Boolean
 	Public Declare Function PXI2327_WritePortULong Lib "PXI2327_32" (ByVal hDevice As IntPtr, ByVal nPort As UInteger, ByVal Value As UInteger) As Boolean

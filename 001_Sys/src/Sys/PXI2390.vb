@@ -31,10 +31,10 @@ Module PXI2390
     Public Declare Function PXI2390_SetMeasureFre Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal ulDelayTime As UInt32, ByVal lChannel As Integer) As Boolean
     Public Declare Function PXI2390_GetMeasureFreSts Lib "PXI2390_32" (ByVal hDevice As Integer, ByRef pCNTStatus As UInt32, ByVal lChannel As Integer) As Boolean
     ''' <summary>
-    ''' VB Long is 64-bit, so this result and every Long address or port argument below cross as
-    ''' eight-byte values.
+    ''' VB Integer is 32-bit, so this result and every address or port argument below cross as
+    ''' four-byte values.
     ''' </summary>
-    Public Declare Function PXI2390_GetMeasureFre Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal lChannel As Integer) As Long
+    Public Declare Function PXI2390_GetMeasureFre Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal lChannel As Integer) As Integer
     ''' <summary>
     ''' A Byte() goes across as a pointer to its first element with no length, so the caller must
     ''' allocate it at least as large as the driver reads or writes. GetDeviceDI and RetDeviceDO
@@ -44,23 +44,23 @@ Module PXI2390
     Public Declare Function PXI2390_GetDeviceDI Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal bDISts As Byte()) As Boolean
     Public Declare Function PXI2390_RetDeviceDO Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal bDOSts As Byte()) As Boolean
     ''' <summary>
-    ''' Each element of pulPCIBar is eight bytes wide, and the array must be allocated before the
+    ''' Each element of pulPCIBar is four bytes wide, and the array must be allocated before the
     ''' call.
     ''' </summary>
-    Public Declare Function PXI2390_GetDeviceBar Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pulPCIBar As Long()) As Boolean
+    Public Declare Function PXI2390_GetDeviceBar Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pulPCIBar As UInt32()) As Boolean
     Public Declare Function PXI2390_GetDevVersion Lib "PXI2390_32" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Boolean
-    Public Declare Function PXI2390_WriteRegisterByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
-    Public Declare Function PXI2390_WriteRegisterWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
-    Public Declare Function PXI2390_WriteRegisterULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
-    Public Declare Function PXI2390_ReadRegisterByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32) As Byte
-    Public Declare Function PXI2390_ReadRegisterWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32) As UInt16
-    Public Declare Function PXI2390_ReadRegisterULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInt32) As UInt32
-    Public Declare Function PXI2390_WritePortByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Long, ByVal Value As Byte) As Boolean
-    Public Declare Function PXI2390_WritePortWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Long, ByVal Value As UInt16) As Boolean
-    Public Declare Function PXI2390_WritePortULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Long, ByVal Value As UInt32) As Boolean
-    Public Declare Function PXI2390_ReadPortByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Long) As Byte
-    Public Declare Function PXI2390_ReadPortWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Long) As UInt16
-    Public Declare Function PXI2390_ReadPortULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Long) As UInt32
+    Public Declare Function PXI2390_WriteRegisterByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
+    Public Declare Function PXI2390_WriteRegisterWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
+    Public Declare Function PXI2390_WriteRegisterULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
+    Public Declare Function PXI2390_ReadRegisterByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal OffsetBytes As UInt32) As Byte
+    Public Declare Function PXI2390_ReadRegisterWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal OffsetBytes As UInt32) As UInt16
+    Public Declare Function PXI2390_ReadRegisterULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal OffsetBytes As UInt32) As UInt32
+    Public Declare Function PXI2390_WritePortByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Integer, ByVal Value As Byte) As Boolean
+    Public Declare Function PXI2390_WritePortWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Integer, ByVal Value As UInt16) As Boolean
+    Public Declare Function PXI2390_WritePortULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Integer, ByVal Value As UInt32) As Boolean
+    Public Declare Function PXI2390_ReadPortByte Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Integer) As Byte
+    Public Declare Function PXI2390_ReadPortWord Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Integer) As UInt16
+    Public Declare Function PXI2390_ReadPortULong Lib "PXI2390_32" (ByVal hDevice As Integer, ByVal pPort As Integer) As UInt32
     ''' <summary>
     ''' Handles from this call go to PXI2390_ReleaseSystemEvent, not PXI2390_ReleaseDevice.
     ''' </summary>

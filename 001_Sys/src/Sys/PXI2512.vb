@@ -175,7 +175,11 @@ Module PXI2512
     <DllImport("PXI2512_32", EntryPoint:="PXI2512_ReadPortByte", _
                  CharSet:=CharSet.Ansi, ExactSpelling:=True, _
                  SetLastError:=True)> _
-        Public Function PXI2512_ReadPortByte(ByVal hDevice As IntPtr, ByRef pbPort As UInteger, ByVal OffsetBytes As UInteger) As Integer
+        Private Function PXI2512_ReadPortByteNative(ByVal hDevice As IntPtr, ByRef pbPort As UInteger, ByVal OffsetBytes As UInteger) As Byte
+    End Function
+
+    Public Function PXI2512_ReadPortByte(ByVal hDevice As IntPtr, ByRef pbPort As UInteger, ByVal OffsetBytes As UInteger) As Integer
+        Return PXI2512_ReadPortByteNative(hDevice, pbPort, OffsetBytes)
     End Function
     ''' <summary>
     ''' The result is a signed Short. Port values from &amp;H8000 up arrive negative, for example

@@ -525,7 +525,7 @@ Module PXI9606
     Declare Function PXI9606_GetPFIDI Lib "PXI9606_32" (ByVal hDevice As IntPtr, ByVal bPFIDISts() As Byte) As Boolean
 
     ' Read/Write Hardware Registers in I/O or Memory space
-    Declare Function PXI9606_GetDeviceAddr Lib "PXI9606_32" (ByVal hDevice As IntPtr, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef LinearAddr As String, <MarshalAs(UnmanagedType.AnsiBStr)> ByRef PhysAddr As String, ByVal RegisterID As Integer) As Boolean
+    Declare Function PXI9606_GetDeviceAddr Lib "PXI9606_32" (ByVal hDevice As IntPtr, ByRef LinearAddr As Integer, ByRef PhysAddr As Integer, ByVal RegisterID As Integer) As Boolean
     ''' <summary>
     ''' The array is pinned in the same way, so the driver fills the caller's elements. It has to be
     ''' allocated before the call.

@@ -440,7 +440,7 @@ Friend Module USB5834
     '*Return:     1     Successful
     '*            <0     The May Error Code
     '*************************************************
-    Declare Function USB5834_GetDevVersion Lib "USB5834_32" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger)
+    Declare Function USB5834_GetDevVersion Lib "USB5834_32" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Integer
 
 #End Region
 
@@ -451,14 +451,20 @@ Friend Module USB5834
     '*Return:     hEvent        >0          Successful
     '*            0             <0     The May Error Code
     '*************************************************
-    Declare Function USB5834_CreateSystemEvent Lib "USB5834_32" (ByVal [void] As Object) As Long
+    Public Function USB5834_CreateSystemEvent(ByVal [void] As Object) As Long
+        Return USB5834_CreateSystemEventNative()
+    End Function
+    Private Declare Function USB5834_CreateSystemEventNative Lib "USB5834_32" Alias "USB5834_CreateSystemEvent" () As Integer
     '*************************************************
     '*Comments:  Release the system event object
     '*Parameters: hEvent,          Input, Standing for the event object 
     '*Return:     True     Successful
     '*            Flase     The May Error Code
     '*************************************************
-    Declare Function USB5834_ReleaseSystemEvent Lib "USB5834_32" (ByVal hEvent As Long) As Boolean
+    Public Function USB5834_ReleaseSystemEvent(ByVal hEvent As Long) As Boolean
+        Return USB5834_ReleaseSystemEventNative(CInt(hEvent))
+    End Function
+    Private Declare Function USB5834_ReleaseSystemEventNative Lib "USB5834_32" Alias "USB5834_ReleaseSystemEvent" (ByVal hEvent As Integer) As Boolean
 #End Region
 
 #End Region

@@ -67,10 +67,10 @@ Module USB5841
 
 #Region "USB File Object"
     ''' <summary>
-    ''' The file name goes by reference as an ANSI BSTR, so characters outside the system ANSI code
+    ''' The file name goes by value as an ANSI character string, so characters outside the system ANSI code
     ''' page do not survive the conversion.
     ''' </summary>
-    Declare Function USB5841_CreateFileObject Lib "USB5841_32" (ByVal hDevice As Integer, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.AnsiBStr)> ByRef strFileName As String, ByVal Mode As Integer) As IntPtr
+    Declare Function USB5841_CreateFileObject Lib "USB5841_32" (ByVal hDevice As Integer, <System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.LPStr)> ByVal strFileName As String, ByVal Mode As Integer) As IntPtr
     ''' <summary>
     ''' The buffer goes by reference, so the native side gets the address of the caller's Integer,
     ''' not its value.

@@ -151,7 +151,12 @@ Module PCI8520
     Public Declare Function PCI8520_GetFileLength Lib "PCI8520_32" (ByVal hFileObject As Int32) As UInt32
     Public Declare Function PCI8520_ReleaseFile Lib "PCI8520_32" (ByVal hFileObject As Int32) As Int32
     Public Declare Function PCI8520_GetDiskFreeBytes Lib "PCI8520_32" (ByRef DiskName As String) As UInt64
-    Public Declare Function PCI8520_CreateSystemEvent Lib "PCI8520_32" (ByVal [void] As Object) As Int32
+    ''' <summary>
+    ''' The library call takes no argument; with the caller-cleaned convention the unused [void]
+    ''' argument is removed again by the caller after the call.
+    ''' </summary>
+    <DllImport("PCI8520_32", CallingConvention:=CallingConvention.Cdecl)> Public Function PCI8520_CreateSystemEvent(ByVal [void] As Object) As Int32
+    End Function
     Public Declare Function PCI8520_ReleaseSystemEvent Lib "PCI8520_32" (ByVal hEvent As Int32) As Int32
     Public Declare Function PCI8520_SaveParaInt Lib "PCI8520_32" (ByVal hDevice As Int32, ByRef strParaName As String, ByVal nValue As Int32) As Int32
     ''' <summary>

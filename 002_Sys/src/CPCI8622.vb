@@ -100,7 +100,7 @@ Module CPCI8622
     Declare Function CPCI8622_GetDiskFreeBytes Lib "CPCI8622_64" (ByRef strDiskName As String) As Long
     Declare Function CPCI8622_CreateSystemEvent Lib "CPCI8622_64" () As IntPtr
     Declare Function CPCI8622_ReleaseSystemEvent Lib "CPCI8622_64" (ByVal hEvent As IntPtr) As Boolean
-    Declare Function CPCI8622_CreateVBThread Lib "CPCI8622_64" (ByRef hThread As Integer, ByVal StartThread As Integer) As Boolean
+    Declare Function CPCI8622_CreateVBThread Lib "CPCI8622_64" (ByRef hThread As IntPtr, ByVal StartThread As IntPtr) As Boolean
     Declare Function CPCI8622_TerminateVBThread Lib "CPCI8622_64" (ByVal hThreadHandle As Integer) As Boolean
 
     Declare Function CPCI8622_DelayTimeUs Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal nTimeUs As Integer) As Boolean

@@ -25,7 +25,7 @@ Module PCI2303
     ''' <summary>
     ''' ByRef lets the library write the BAR value into the caller's Int64.
     ''' </summary>
-    Declare Function PCI2303_GetDeviceBar Lib "PCI2303_64" (ByVal hDevice As System.IntPtr, ByRef pbPCIBar As Int64) As Object
+    Declare Function PCI2303_GetDeviceBar Lib "PCI2303_64" (ByVal hDevice As System.IntPtr, ByRef pbPCIBar As Int64) As Boolean
 
     Declare Function PCI2303_WritePortByte Lib "PCI2303_64" (ByVal hDevice As IntPtr, ByVal pbPort As Int64, ByVal Value As Byte) As Boolean
     Declare Function PCI2303_WritePortWord Lib "PCI2303_64" (ByVal hDevice As IntPtr, ByVal pbPort As Int64, ByVal Value As UInt16) As Boolean

@@ -221,7 +221,7 @@ Module PCI2306
     ' These functions can access device Register directly.
     ' Should be used carefully.
     Public Declare Function PCI2306_GetDeviceAddr Lib "PCI2306_64" Alias "PCI2306_GetDeviceAddr" _
-    (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal PhysAddr As Long, ByVal RegisterID As Integer) As Boolean
+    (ByVal hDevice As IntPtr, ByRef LinearAddr As Long, ByRef PhysAddr As Long, ByVal RegisterID As Integer) As Boolean
 
     ''' <summary>
     ''' The suffix sets the access width to match Value: Byte is 8 bits, Word 16 and ULong 32.

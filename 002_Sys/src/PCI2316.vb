@@ -10,7 +10,7 @@ Module PCI2316
 #Region "Device API function"
     Declare Function PCI2316_CreateDevice Lib "PCI2316_64" (ByVal DeviceLgcID As Integer) As Integer
     Declare Function PCI2316_GetDeviceCount Lib "PCI2316_64" (ByVal hDevice As Integer) As Integer
-    Declare Function PCI2316_GetDeviceCurrentID Lib "PCI2316_64" (ByVal hDevice As Integer) As Integer
+    Declare Function PCI2316_GetDeviceCurrentID Lib "PCI2316_64" (ByVal hDevice As Integer, Optional ByRef DeviceLgcID As Integer = 0, Optional ByRef DevicePhysID As Integer = 0) As Integer
     Declare Function PCI2316_ListDeviceDlg Lib "PCI2316_64" (ByVal hDevice As Integer) As Boolean
     Declare Function PCI2316_ReleaseDevice Lib "PCI2316_64" (ByVal hDevice As Integer) As Boolean
 #End Region

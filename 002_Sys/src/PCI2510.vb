@@ -363,7 +363,7 @@ Module PCI2510
 
     'DO Function control
     Declare Function PCI2510_ClrDOFIFO Lib "PCI2510_64" (ByVal hDevice As Integer) As Boolean
-    Declare Function PCI2510_EnableDOTerminator Lib "PCI2510_64" (ByVal hDevice As Integer, ByRef bEnable As Boolean) As Boolean
+    Declare Function PCI2510_EnableDOTerminator Lib "PCI2510_64" (ByVal hDevice As Integer, ByVal bEnable As Boolean) As Boolean
     ''' <summary>
     ''' Takes the same 44-byte mode record as InitDeviceDI, passed by address.
     ''' </summary>
@@ -434,7 +434,7 @@ Module PCI2510
     Declare Function PCI2510_ResetParaDOMode Lib "PCI2510_64" (ByVal hDevice As Integer, ByRef pDOModePara As PCI2510_PARA_MODE_DIO) As Boolean
 
     'PCI BAR for editor
-    Declare Function PCI2510_GetDeviceBar Lib "PCI2510_64" (ByVal hDevice As Integer, pulPCIBar As UInt32) As Boolean
+    Declare Function PCI2510_GetDeviceBar Lib "PCI2510_64" (ByVal hDevice As Integer, ByRef pulPCIBar As UInt32) As Boolean
 
     'memory mapping
     Declare Function PCI2510_WriteRegisterByte Lib "PCI2510_64" (ByVal hDevice As Integer, _

@@ -88,7 +88,7 @@ Module PCI8025
 
 #Region "PCI8025 AI"
     Public Declare Function PCI8025_SetDevFrequencyAD Lib "PCI8025_64" (ByVal hDevice As IntPtr, ByVal nFrequency As Int32) As Boolean
-    Public Declare Function PCI8025_SetDevTrigSrcAD Lib "PCI8025_64" (ByVal hDevice As IntPtr, ByVal TriggerSource As Integer)
+    Public Declare Function PCI8025_SetDevTrigSrcAD Lib "PCI8025_64" (ByVal hDevice As IntPtr, ByVal TriggerSource As Integer) As Boolean
     ''' <summary>
     ''' The status struct holds nTriggerPos as Int32, while GetDevTrigPosAD below returns it as
     ''' Int64.

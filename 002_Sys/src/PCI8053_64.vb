@@ -203,7 +203,7 @@ Module PCI8053_64
 
     Declare Function PCI8053_RetDeviceDO Lib "PCI8053_64" (ByVal hDevice As IntPtr, ByVal bDOSts As Byte()) As Boolean
 
-    Declare Function PCI8053_GetDeviceBar Lib "PCI8053_64" (ByVal hDevice As IntPtr, ByVal pulPCIBar As UInteger) As Integer
+    Declare Function PCI8053_GetDeviceBar Lib "PCI8053_64" (ByVal hDevice As IntPtr, ByVal pulPCIBar As UInteger()) As Integer
 
     Declare Function PCI8053_GetDevVersion Lib "PCI8053_64" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 

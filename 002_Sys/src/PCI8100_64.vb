@@ -160,7 +160,7 @@ Module PCI8100_64
     Declare Function PCI8100_kbhit Lib "PCI8100_64" () As Boolean
     Declare Function PCI8100_getch Lib "PCI8100_64" () As SByte
     Declare Function PCI8100_DelayTimeUs Lib "PCI8100_64" (ByVal hDevice As Integer, ByVal nTimeUs As Integer) As Boolean
-    Declare Function PCI8100_64_SaveParaInt Lib "PCI8100_64" (ByVal hDevice As Integer, ByRef strParaName As String, ByVal nValue As Integer) As Boolean
+    Declare Function PCI8100_64_SaveParaInt Lib "PCI8100_64" Alias "PCI8100_SaveParaInt" (ByVal hDevice As Integer, ByRef strParaName As String, ByVal nValue As Integer) As Boolean
     Declare Function PCI8100_LoadParaInt Lib "PCI8100_64" (ByVal hDevice As Integer, ByRef strParaName As String, ByVal nDefaultVal As Integer) As UInt32
     Declare Function PCI8100_SaveParaString Lib "PCI8100_64" (ByVal hDevice As Integer, ByRef strParaName As String, ByRef strParaVal As String) As Boolean
     Declare Function PCI8100_LoadParaString Lib "PCI8100_64" (ByVal hDevice As Integer, ByRef strParaName As String, ByRef strParaVal As String, ByVal strDefaultVal As Short) As Boolean

@@ -145,7 +145,7 @@ Module PCI8192
 
     '---------  寄存器/端口操作
     Public Declare Function PCI8192_GetDeviceBar Lib "PCI8192_64" (ByVal hDevice As IntPtr, ByRef pbPCIBar As Long) As Boolean
-    Public Declare Function PCI8192_WriteRegisterByte Lib "PCI8192_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8192_WriteRegisterByte Lib "PCI8192_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     ''' <summary>
     ''' Addresses are Long so that a 64-bit value from PCI8192_GetDeviceBar fits.
     ''' </summary>

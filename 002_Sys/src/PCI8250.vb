@@ -33,10 +33,10 @@ Module PCI8250
     Declare Function PCI8250_InitDeviceDA Lib "PCI8250_64" Alias "PCI8250_InitDeviceDA" (ByVal hDevice As IntPtr, ByRef pDAPara As PCI8250_DA_PARA, ByVal nDAChannel As Integer) As Boolean
     Declare Function PCI8250_WriteDeviceDA Lib "PCI8250_64" Alias "PCI8250_WriteDeviceDA" (ByVal hDevice As IntPtr, ByVal nDAData As Integer, ByVal nDAChannel As Integer) As Boolean
 
-    Declare Function PCI8250_GetDeviceBar Lib "PCI8250_64" Alias "PCI8250_GetDeviceBar" (ByVal hDevice As IntPtr, ByVal pbPCIBar As Long) As Boolean
+    Declare Function PCI8250_GetDeviceBar Lib "PCI8250_64" Alias "PCI8250_GetDeviceBar" (ByVal hDevice As IntPtr, ByRef pbPCIBar As Long) As Boolean
     Declare Function PCI8250_WriteRegisterByte Lib "PCI8250_64" Alias "PCI8250_WriteRegisterByte" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     Declare Function PCI8250_WriteRegisterWord Lib "PCI8250_64" Alias "PCI8250_WriteRegisterWord" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
-    Declare Function PCI8250_WriteRegisterULong Lib "PCI8250_64" Alias "PCI8250_WriteRegisterULong" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As UInt16) As Boolean
+    Declare Function PCI8250_WriteRegisterULong Lib "PCI8250_64" Alias "PCI8250_WriteRegisterULong" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
     Declare Function PCI8250_ReadRegisterByte Lib "PCI8250_64" Alias "PCI8250_ReadRegisterByte" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger) As Byte
     Declare Function PCI8250_ReadRegisterWord Lib "PCI8250_64" Alias "PCI8250_ReadRegisterWord" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger) As UInt16
     Declare Function PCI8250_ReadRegisterULong Lib "PCI8250_64" Alias "PCI8250_ReadRegisterULong" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As Long, ByVal OffsetBytes As UInteger) As UInteger
@@ -48,7 +48,7 @@ Module PCI8250
     Declare Function PCI8250_ReadPortWord Lib "PCI8250_64" Alias "PCI8250_ReadPortWord" (ByVal hDevice As IntPtr, ByVal pPort As Long) As UInt16
     Declare Function PCI8250_ReadPortULong Lib "PCI8250_64" Alias "PCI8250_ReadPortULong" (ByVal hDevice As IntPtr, ByVal pPort As Long) As UInt32
 
-    Declare Function PCI8250_CreateSystemEvent Lib "PCI8250_64" Alias "PCI8250_CreateSystemEvent" (ByVal [void] As Object) As Object
+    Declare Function PCI8250_CreateSystemEvent Lib "PCI8250_64" Alias "PCI8250_CreateSystemEvent" (ByVal [void] As Object) As IntPtr
     Declare Function PCI8250_ReleaseSystemEvent Lib "PCI8250_64" Alias "PCI8250_ReleaseSystemEvent" (ByVal hEvent As IntPtr) As Boolean
 
 End Module

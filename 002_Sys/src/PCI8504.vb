@@ -206,7 +206,7 @@ Module PCI8504
    <DllImport("PCI8504_64", ExactSpelling:=True, SetLastError:=True)> Public Function PCI8504_ResetParaAD(hDevice As IntPtr, ByRef pADPara As PCI8504_PARA_AD) As Boolean
    End Function
    '========================================================================
-   <DllImport("PCI8504_64", ExactSpelling:=True, SetLastError:=True)> Public Function PCI8504_GetDeviceBar(hDevice As IntPtr, pulPCIBar As UInteger) As Boolean
+   <DllImport("PCI8504_64", ExactSpelling:=True, SetLastError:=True)> Public Function PCI8504_GetDeviceBar(hDevice As IntPtr, ByRef pulPCIBar As UInteger) As Boolean
    End Function
    <DllImport("PCI8504_64", ExactSpelling:=True, SetLastError:=True)> Public Function PCI8504_GetDevVersion(hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
    End Function

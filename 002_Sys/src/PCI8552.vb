@@ -417,7 +417,7 @@ Friend Module PCI8552
     '** Output Parameters:
     '   UINT32: Register values
     '****************************************************************************/ 
-    <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
+    <DllImport("PCI8552_64", EntryPoint:="PCI8552_ReadRegisterULong", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
     Public Function PCI8552_WriteRegisterULong(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UInteger
     End Function
 
@@ -501,7 +501,7 @@ Friend Module PCI8552
     '** Output Parameters: 
     '  port value
     '****************************************************************************/ 
-    <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
+    <DllImport("PCI8552_64", EntryPoint:="PCI8552_ReadPortULong", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
     Public Function PCI8552_ReadRegisterULong(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UInteger
     End Function
 

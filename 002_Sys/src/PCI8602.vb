@@ -584,7 +584,7 @@ Module PCI8602
     ''' </summary>
     Declare Function PCI8602_ReadPortUInt32 Lib "PCI8602_64" (hDevice As IntPtr, nPort As Integer) As Integer
 
-    Declare Function PCI8602_CreateSystemEvent Lib "PCI8602" () As IntPtr
+    Declare Function PCI8602_CreateSystemEvent Lib "PCI8602_64" () As IntPtr
 
     Declare Function PCI8602_ReleaseSystemEvent Lib "PCI8602_64" (hEvent As IntPtr) As Integer
 

@@ -306,7 +306,7 @@ Module PCI8603_64
 	Public Declare Function PCI8603_GetDeviceDI Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal bDISts() As Byte) As Boolean
 	Public Declare Function PCI8603_RetDeviceDO Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal bDOSts() As Byte) As Boolean
 	
-	Public Declare Function PCI8603_GetDeviceAddr Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal pbPhysAddr As Integer, ByVal RegisterID As Integer) As Boolean
+	Public Declare Function PCI8603_GetDeviceAddr Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pbLinearAddr As Long, ByRef pbPhysAddr As Long, ByVal RegisterID As Integer) As Boolean
 	''' <summary>
 	''' The BAR array is passed as a pointer with no length. It must be large enough for all values
 	''' the library fills in.
@@ -314,12 +314,12 @@ Module PCI8603_64
 	Public Declare Function PCI8603_GetDeviceBar Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal pulPCIBar() As Integer) As Boolean
 	Public Declare Function PCI8603_GetDevVersion Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 	
-	Public Declare Function PCI8603_WriteRegisterByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer, ByVal Value As Byte) As Boolean
-	Public Declare Function PCI8603_WriteRegisterWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
-	Public Declare Function PCI8603_WriteRegisterULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
-	Public Declare Function PCI8603_ReadRegisterByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer) As Byte
-	Public Declare Function PCI8603_ReadRegisterWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer) As Integer
-	Public Declare Function PCI8603_ReadRegisterULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer) As Integer
+	Public Declare Function PCI8603_WriteRegisterByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Byte) As Boolean
+	Public Declare Function PCI8603_WriteRegisterWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
+	Public Declare Function PCI8603_WriteRegisterULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
+	Public Declare Function PCI8603_ReadRegisterByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Byte
+	Public Declare Function PCI8603_ReadRegisterWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Integer
+	Public Declare Function PCI8603_ReadRegisterULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Integer
 	
 	Public Declare Function PCI8603_WritePortByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
 	Public Declare Function PCI8603_WritePortWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Integer) As Boolean

@@ -209,7 +209,7 @@ Module PCI8620
     End Structure
 
     '   PCI-8620 Base Functions 
-    Declare Function PCI8620_CreateDevice Lib "PCI8620_64" Alias "PCI8620_CreateDevice" (ByVal DeviceID As IntPtr) As Integer
+    Declare Function PCI8620_CreateDevice Lib "PCI8620_64" Alias "PCI8620_CreateDevice" (ByVal DeviceID As IntPtr) As System.IntPtr
     ''' <summary>
     ''' Every device call takes this pointer-sized hDevice handle.
     ''' </summary>

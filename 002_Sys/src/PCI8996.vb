@@ -345,7 +345,7 @@ Module PCI8996
     '                  Failed           - FALSE - Call PCI8996_GetLastError() for more information.
     '----------------------------------------------------------------------------
     Public Declare Function PCI8996_ReadDeviceProAD_Npt Lib "PCI8996_64" _
-                (ByVal hDevice As IntPtr, ByVal ADBuffer As Integer(), _
+                (ByVal hDevice As IntPtr, ByVal ADBuffer As UInt16(), _
                  ByVal nReadSizeWords As UInt32, ByRef nRetSizeWords As Integer) As Boolean
 
 
@@ -386,7 +386,7 @@ Module PCI8996
     '                  Failed           - FALSE - Call PCI8996_GetLastError() for more information.
     '----------------------------------------------------------------------------
     Public Declare Function PCI8996_ReadDeviceProAD_Half Lib "PCI8996_64" _
-                (ByVal hDevice As IntPtr, ByVal ADBuffer As Integer(), _
+                (ByVal hDevice As IntPtr, ByVal ADBuffer As UInt16(), _
                  ByVal nReadSizeWords As UInt32, ByRef nRetSizeWords As Integer) As Boolean
 				 
 	'****************************************************************************

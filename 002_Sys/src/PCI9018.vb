@@ -202,7 +202,7 @@ Module PCI9018
     Public Declare Function PCI9018_ResetParaAD Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI9018_PARA_AD) As Boolean
 
     ' 获取   PCI设备基址
-    Public Declare Function PCI9018_GetDeviceBar Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPCIBar As Byte) As Boolean
+    Public Declare Function PCI9018_GetDeviceBar Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As IntPtr) As Boolean
 
     '--------------------------------------------------------------------
     ' 获取设备版本信息
@@ -215,34 +215,34 @@ Module PCI9018
     ' access devices register directly.
     '---------------------------------------------------------------------
     ' 向设备写寄存器
-    Public Declare Function PCI9018_WriteRegisterByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI9018_WriteRegisterByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     ''' <summary>
-    ''' The three widths differ only in the type of Value. pbLinearAddr is passed ByRef, so the
-    ''' native side receives the address of that variable, not a copy of it.
+    ''' The three widths differ only in the type of Value. pbLinearAddr is passed ByVal, so the
+    ''' native side receives the base address value itself.
     ''' </summary>
-    Public Declare Function PCI9018_WriteRegisterWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
-    Public Declare Function PCI9018_WriteRegisterULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI9018_WriteRegisterWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI9018_WriteRegisterULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     ' 从设备读取寄存器
-    Public Declare Function PCI9018_ReadRegisterByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As Byte
+    Public Declare Function PCI9018_ReadRegisterByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
     ''' <summary>
     ''' Unlike the write functions, these return the value itself and no success flag.
     ''' </summary>
-    Public Declare Function PCI9018_ReadRegisterWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UShort
-    Public Declare Function PCI9018_ReadRegisterULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UInteger
+    Public Declare Function PCI9018_ReadRegisterWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
+    Public Declare Function PCI9018_ReadRegisterULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
 
     ' 向设备写I/O
-    Public Declare Function PCI9018_WritePortByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI9018_WritePortByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
     ''' <summary>
-    ''' Port writes follow the same pattern as the register writes, with pbPort passed ByRef.
+    ''' Port writes follow the same pattern as the register writes, with pbPort passed ByVal.
     ''' </summary>
-    Public Declare Function PCI9018_WritePortWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
-    Public Declare Function PCI9018_WritePortULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI9018_WritePortWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI9018_WritePortULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     ' 从设备读取I/O
-    Public Declare Function PCI9018_ReadPortByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As Byte
-    Public Declare Function PCI9018_ReadPortWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UShort
-    Public Declare Function PCI9018_ReadPortULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UInteger
+    Public Declare Function PCI9018_ReadPortByte Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As Byte
+    Public Declare Function PCI9018_ReadPortWord Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As UShort
+    Public Declare Function PCI9018_ReadPortULong Lib "PCI9018_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
 
     '---------------------------------------------------------------------
     ' + Event functions

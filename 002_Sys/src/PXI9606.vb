@@ -511,7 +511,7 @@ Module PXI9606
     ''' <summary>
     ''' RegisterID takes one of the PXI9606_REG_ codes.
     ''' </summary>
-    Public Declare Function PXI9606_GetDeviceAddr Lib "PXI9606_64" (ByVal hDevice As IntPtr, ByRef LinearAddr As String, ByRef PhysAddr As String, ByVal RegisterID As Int32) As Boolean
+    Public Declare Function PXI9606_GetDeviceAddr Lib "PXI9606_64" (ByVal hDevice As IntPtr, ByRef LinearAddr As IntPtr, ByRef PhysAddr As IntPtr, ByVal RegisterID As Int32) As Boolean
     Public Declare Function PXI9606_GetDeviceBar Lib "PXI9606_64" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As Int32) As Boolean
     ''' <summary>
     ''' These register and port calls read and write the card directly through the driver, with no

@@ -51,6 +51,7 @@ Module Sys
         bRet = DAM3000M_InitDevice(hDevice, lBaud, True, 100)
         If bRet = False Then
             Console.WriteLine("initinalize device failed")
+            DAM3000M_ReleaseDevice(hDevice)
             Exit Sub
         End If
         Console.WriteLine("Please input Channel count")

@@ -158,7 +158,7 @@ Module USB5834
 #End Region
 
 #Region "version function"
-    Declare Function USB5834_GetDevVersion Lib "USB5834_64" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32)
+    Declare Function USB5834_GetDevVersion Lib "USB5834_64" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Integer
 #End Region
 
     Declare Function USB5834_CreateSystemEvent Lib "USB5834_64" (ByVal [void] As Object) As Long

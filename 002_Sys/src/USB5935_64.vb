@@ -132,7 +132,7 @@ Module USB5935_64
 
     Declare Function USB5935_GetDevVersion Lib "USB5935_64" Alias "USB5935_GetDevVersion" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 
-    Declare Function USB5935_CreateFileObject Lib "USB5935_64" Alias "USB5935_CreateFileObject" (ByVal hDevice As IntPtr, ByRef strFileName As String, ByVal Mode As Integer) As Integer
+    Declare Function USB5935_CreateFileObject Lib "USB5935_64" Alias "USB5935_CreateFileObject" (ByVal hDevice As IntPtr, ByVal strFileName As String, ByVal Mode As Integer) As Integer
     ''' <summary>
     ''' Pass the first element of a UInt16 buffer. nWriteSizeBytes is twice the sample count, so 256
     ''' samples give 512.
@@ -146,7 +146,7 @@ Module USB5935_64
     Declare Function USB5935_SetFileOffset Lib "USB5935_64" Alias "USB5935_SetFileOffset" (ByVal hFileObject As IntPtr, ByVal nOffsetBytes As Integer) As Boolean
     Declare Function USB5935_GetFileLength Lib "USB5935_64" Alias "USB5935_GetFileLength" (ByVal hFileObject As IntPtr) As UInteger
     Declare Function USB5935_ReleaseFile Lib "USB5935_64" Alias "USB5935_ReleaseFile" (ByVal hFileObject As IntPtr) As Boolean
-    Declare Function USB5935_GetDiskFreeBytes Lib "USB5935_64" Alias "USB5935_GetDiskFreeBytes" (ByRef strDiskName As String) As UInteger
+    Declare Function USB5935_GetDiskFreeBytes Lib "USB5935_64" Alias "USB5935_GetDiskFreeBytes" (ByVal strDiskName As String) As UInteger
 
     Declare Function USB5935_CreateSystemEvent Lib "USB5935_64" Alias "USB5935_CreateSystemEvent" (ByVal [void] As Object) As Integer
     Declare Function USB5935_ReleaseSystemEvent Lib "USB5935_64" Alias "USB5935_ReleaseSystemEvent" (ByVal hEvent As IntPtr) As Boolean

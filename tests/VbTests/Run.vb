@@ -12,6 +12,8 @@ Friend NotInheritable Class Run
 
     Public Shared ReadOnly Root As String = FindRoot()
     Private ReadOnly process As Process
+    ''' <summary>The folder where the DAM3000M stand-in keeps the modules' registers.</summary>
+    Public ReadOnly Registers As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     Private ReadOnly printed As New StringBuilder(), reported As New StringBuilder()
     Private searched As Integer
 
@@ -31,11 +33,10 @@ Friend NotInheritable Class Run
             .RedirectStandardError = True,
             .StandardOutputEncoding = Encoding.UTF8
         }
-        Dim registers = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(registers)
+        Directory.CreateDirectory(Registers)
         start.EnvironmentVariables("LD_LIBRARY_PATH") = Path.Combine(Root, "stubs", "lib")
         start.EnvironmentVariables("LANG") = "C.UTF-8"
-        start.EnvironmentVariables("TMPDIR") = registers
+        start.EnvironmentVariables("TMPDIR") = Registers
         process = Process.Start(start)
         AddHandler process.OutputDataReceived, Sub(s, e) Append(printed, e.Data)
         AddHandler process.ErrorDataReceived, Sub(s, e) Append(reported, e.Data)

@@ -56,6 +56,7 @@ Module Module1
         bIsExit = DAM3000M.DAM3000M_InitDevice(btDevHnd, Baud, 8, 0, 0, 100, 0)
         If (bIsExit = False) Then
             Console.WriteLine("初始化失败！")
+            DAM3000M.DAM3000M_ReleaseDevice(btDevHnd)
             Return
         End If
 
@@ -82,6 +83,7 @@ Module Module1
         Dim OverFlowControl As UInt16 = System.Convert.ToUInt16(Console.ReadLine())
         ' The overflow mode sits in bit 2, so choosing 1 gives the value 4.
         CountControl = CountControl Or (OverFlowControl << 2)
+        DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 80 + Chn, CountControl)
 
         '***********设置计数值的最小值，最大值，初值***********
         '设置最小值

@@ -87,36 +87,36 @@ Module PCI8502
     Declare Function PCI8502_ResetParaAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8502_PARA_AD) As Boolean
 
 
-    Declare Function PCI8502_GetDeviceBar Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pulPCIBar As SByte) As Boolean
+    Declare Function PCI8502_GetDeviceBar Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pulPCIBar As Long) As Boolean
 
     Declare Function PCI8502_GetDevVersion Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 
-    Declare Function PCI8502_WriteRegisterByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8502_WriteRegisterByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
 
-    Declare Function PCI8502_WriteRegisterWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
-    Declare Function PCI8502_WriteRegisterUInt32 Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8502_WriteRegisterWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Declare Function PCI8502_WriteRegisterUInt32 Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     ''' <summary>
     ''' Register and port reads return the value itself with no success flag, so a failed read
     ''' cannot be told apart from a real value.
     ''' </summary>
-    Declare Function PCI8502_ReadRegisterByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As Byte
+    Declare Function PCI8502_ReadRegisterByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
 
-    Declare Function PCI8502_ReadRegisterWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UShort
+    Declare Function PCI8502_ReadRegisterWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
 
-    Declare Function PCI8502_WriteRegisterULong Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UInteger
+    Declare Function PCI8502_WriteRegisterULong Lib "PCI8502_64" Alias "PCI8502_ReadRegisterULong" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
 
-    Declare Function PCI8502_WritePortByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8502_WritePortByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
 
-    Declare Function PCI8502_WritePortWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
-    Declare Function PCI8502_WritePortUInt32 Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8502_WritePortWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Declare Function PCI8502_WritePortUInt32 Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
 
 
-    Declare Function PCI8502_ReadPortByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As Byte
+    Declare Function PCI8502_ReadPortByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As Byte
 
-    Declare Function PCI8502_ReadPortWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UShort
+    Declare Function PCI8502_ReadPortWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UShort
 
-    Declare Function PCI8502_ReadRegisterULong Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UInteger
+    Declare Function PCI8502_ReadRegisterULong Lib "PCI8502_64" Alias "PCI8502_ReadPortULong" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
 
     Declare Function PCI8502_CreateSystemEvent Lib "PCI8502_64" () As Integer
     Declare Function PCI8502_ReleaseSystemEvent Lib "PCI8502_64" (ByVal hEvent As Integer) As Boolean

@@ -109,20 +109,20 @@ Module PCI9018
     Public Declare Function PCI9018_LoadParaAD Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pADPara As PCI9018_PARA_AD) As Boolean
     Public Declare Function PCI9018_ResetParaAD Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pADPara As PCI9018_PARA_AD) As Boolean
 
-    Public Declare Function PCI9018_GetDeviceBar Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPCIBar As Byte) As Boolean
+    Public Declare Function PCI9018_GetDeviceBar Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As IntPtr) As Boolean
     Public Declare Function PCI9018_GetDevVersion Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Boolean
-    Public Declare Function PCI9018_WriteRegisterByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
-    Public Declare Function PCI9018_WriteRegisterWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
-    Public Declare Function PCI9018_WriteRegisterULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
-    Public Declare Function PCI9018_ReadRegisterByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInt32) As Byte
-    Public Declare Function PCI9018_ReadRegisterWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInt32) As UInt16
-    Public Declare Function PCI9018_ReadRegisterULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInt32) As UInt32
-    Public Declare Function PCI9018_WritePortByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInt32, ByVal Value As Byte) As Boolean
-    Public Declare Function PCI9018_WritePortWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInt32, ByVal Value As UInt16) As Boolean
-    Public Declare Function PCI9018_WritePortULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInt32, ByVal Value As UInt32) As Boolean
-    Public Declare Function PCI9018_ReadPortByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInt32) As Byte
-    Public Declare Function PCI9018_ReadPortWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInt32) As UInt16
-    Public Declare Function PCI9018_ReadPortULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInt32) As UInt32
+    Public Declare Function PCI9018_WriteRegisterByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI9018_WriteRegisterWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
+    Public Declare Function PCI9018_WriteRegisterULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
+    Public Declare Function PCI9018_ReadRegisterByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As Byte
+    Public Declare Function PCI9018_ReadRegisterWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As UInt16
+    Public Declare Function PCI9018_ReadRegisterULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As UInt32
+    Public Declare Function PCI9018_WritePortByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInt32, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI9018_WritePortWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInt32, ByVal Value As UInt16) As Boolean
+    Public Declare Function PCI9018_WritePortULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInt32, ByVal Value As UInt32) As Boolean
+    Public Declare Function PCI9018_ReadPortByte Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInt32) As Byte
+    Public Declare Function PCI9018_ReadPortWord Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInt32) As UInt16
+    Public Declare Function PCI9018_ReadPortULong Lib "PCI9018_32" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInt32) As UInt32
     ''' <summary>
     ''' Returns an event handle that must be passed back to ReleaseSystemEvent.
     ''' </summary>

@@ -478,7 +478,7 @@ Module PCI8603
     '8.1) Device Resource
 
     '获取设备的寄存器基地址，端口基地址
-    Declare Function PCI8603_GetDeviceAddr Lib "PCI8603_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As Integer, ByVal pbPhysAddr As Integer, ByVal RegisterID As Integer) As Boolean
+    Declare Function PCI8603_GetDeviceAddr Lib "PCI8603_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Integer, ByRef pbPhysAddr As Integer, ByVal RegisterID As Integer) As Boolean
 
     '获取设备的PCI Bar
     Declare Function PCI8603_GetDeviceBar Lib "PCI8603_32" (ByVal hDevice As Integer, ByVal pulPCIBar() As Integer) As Boolean

@@ -177,12 +177,12 @@ Module PCI8996
     Declare Function PCI8996_StartDeviceProAD Lib "PCI8996_32" (ByVal hDevice As IntPtr) As Boolean
     ''' <summary>
     ''' The array reaches native code only as a pointer to its first element, so it must hold at
-    ''' least nReadSizeWords Integers because the driver cannot see its length. nRetSizeWords
+    ''' least nReadSizeWords UInt16 values because the driver cannot see its length. nRetSizeWords
     ''' reports how many were actually returned.
     ''' </summary>
-    Declare Function PCI8996_ReadDeviceProAD_Npt Lib "PCI8996_32" (ByVal hDevice As IntPtr, ByVal ADBuffer() As Integer, ByVal nReadSizeWords As UInteger, ByRef nRetSizeWords As Integer) As Boolean
+    Declare Function PCI8996_ReadDeviceProAD_Npt Lib "PCI8996_32" (ByVal hDevice As IntPtr, ByVal ADBuffer() As UInt16, ByVal nReadSizeWords As UInteger, ByRef nRetSizeWords As Integer) As Boolean
     Declare Function PCI8996_GetDevStatusProAD Lib "PCI8996_32" (ByVal hDevice As IntPtr, ByRef pADStatus As PCI8996_STATUS_AD) As Boolean
-    Declare Function PCI8996_ReadDeviceProAD_Half Lib "PCI8996_32" (ByVal hDevice As IntPtr, ByVal ADBuffer() As Integer, ByVal nReadSizeWords As UInteger, ByRef nRetSizeWords As Integer) As Boolean
+    Declare Function PCI8996_ReadDeviceProAD_Half Lib "PCI8996_32" (ByVal hDevice As IntPtr, ByVal ADBuffer() As UInt16, ByVal nReadSizeWords As UInteger, ByRef nRetSizeWords As Integer) As Boolean
     Declare Function PCI8996_StopDeviceProAD Lib "PCI8996_32" (ByVal hDevice As IntPtr) As Boolean
     Declare Function PCI8996_ReleaseDeviceProAD Lib "PCI8996_32" (ByVal hDevice As IntPtr) As Boolean
 

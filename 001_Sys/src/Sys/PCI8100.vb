@@ -173,7 +173,7 @@ Public Declare Function PCI8100_kbhit Lib "PCI8100_32" () As Boolean
 Public Declare Function PCI8100_getch Lib "PCI8100_32" () As SByte
 Public Declare Function PCI8100_DelayTimeUs Lib "PCI8100_32" (ByVal hDevice As Integer, ByVal nTimeUs As Integer) As Boolean
 
-Public Declare Function PCI8100_32_SaveParaInt Lib "PCI8100_32" (ByVal hDevice As Integer, ByVal strParaName As String, ByVal nValue As Integer) As Boolean
+Public Declare Function PCI8100_32_SaveParaInt Lib "PCI8100_32" Alias "PCI8100_SaveParaInt" (ByVal hDevice As Integer, ByVal strParaName As String, ByVal nValue As Integer) As Boolean
 Public Declare Function PCI8100_LoadParaInt Lib "PCI8100_32" (ByVal hDevice As Integer, ByVal strParaName As String, ByVal nDefaultVal As Integer) As UInt32
 Public Declare Function PCI8100_SaveParaString Lib "PCI8100_32" (ByVal hDevice As Integer, ByVal strParaName As String, ByVal strParaVal As String) As Boolean
 Public Declare Function PCI8100_LoadParaString Lib "PCI8100_32" (ByVal hDevice As Integer, ByVal strParaName As String, ByVal strParaVal As String, strDefaultVal As Short) As Boolean

@@ -56,39 +56,39 @@ namespace Sys
         public static extern bool PXI2327_SetDeviceDO(IntPtr hDevice, Byte[] bDOSts);
 
         /// <summary>
-        /// The ref byte receives the first byte of the driver's BAR data; the register and port
-        /// calls take that same byte by ref as their base.
+        /// pbPCIBar receives the driver's BAR addresses; the register and port calls take one of
+        /// them by value as their base.
         /// </summary>
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_GetDeviceBar(IntPtr hDevice, ref byte pbPCIBar);
+        public static extern bool PXI2327_GetDeviceBar(IntPtr hDevice, IntPtr[] pbPCIBar);
         [DllImport("PXI2327_64.DLL")]
         public static extern bool PXI2327_GetDevVersion(IntPtr hDevice, ref UInt32 pulFmwVersion, ref UInt32 pulDriverVersion);
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_WriteRegisterByte(IntPtr hDevice, ref Byte pbLinearAddr, UInt32 OffsetBytes, Byte Value);
+        public static extern bool PXI2327_WriteRegisterByte(IntPtr hDevice, IntPtr pbLinearAddr, UInt32 OffsetBytes, Byte Value);
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_WriteRegisterWord(IntPtr hDevice, ref Byte pbLinearAddr, UInt32 OffsetBytes, UInt16 value);
+        public static extern bool PXI2327_WriteRegisterWord(IntPtr hDevice, IntPtr pbLinearAddr, UInt32 OffsetBytes, UInt16 value);
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_WriteRegisterULong(IntPtr hDevice, ref Byte pbLinearAddr, UInt32 OffsetBytes, UInt32 Value);
+        public static extern bool PXI2327_WriteRegisterULong(IntPtr hDevice, IntPtr pbLinearAddr, UInt32 OffsetBytes, UInt32 Value);
 
         [DllImport("PXI2327_64.DLL")]
-        public static extern Byte PXI2327_ReadRegisterByte(IntPtr hDevice, ref Byte pbLinearAddr, UInt32 OffsetBytes);
+        public static extern Byte PXI2327_ReadRegisterByte(IntPtr hDevice, IntPtr pbLinearAddr, UInt32 OffsetBytes);
         [DllImport("PXI2327_64.DLL")]
-        public static extern UInt16 PXI2327_ReadRegisterWord(IntPtr hDevice, ref Byte pbLinearAddr, UInt32 OffsetBytes);
+        public static extern UInt16 PXI2327_ReadRegisterWord(IntPtr hDevice, IntPtr pbLinearAddr, UInt32 OffsetBytes);
         [DllImport("PXI2327_64.DLL")]
-        public static extern UInt32 PXI2327_ReadRegisterULong(IntPtr hDevice, ref Byte pbLinearAddr, UInt32 OffsetBytes);
+        public static extern UInt32 PXI2327_ReadRegisterULong(IntPtr hDevice, IntPtr pbLinearAddr, UInt32 OffsetBytes);
 
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_WritePortByte(IntPtr hDevice, ref Byte pbPort, UInt32 OffsetBytes, Byte Value);
+        public static extern bool PXI2327_WritePortByte(IntPtr hDevice, IntPtr pbPort, UInt32 OffsetBytes, Byte Value);
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_WritePortWord(IntPtr hDevice, ref Byte pbPort, UInt32 OffsetBytes, UInt16 Value);
+        public static extern bool PXI2327_WritePortWord(IntPtr hDevice, IntPtr pbPort, UInt32 OffsetBytes, UInt16 Value);
         [DllImport("PXI2327_64.DLL")]
-        public static extern bool PXI2327_WritePortULong(IntPtr hDevice, ref Byte pbPort, UInt32 OffsetBytes, UInt32 Value);
+        public static extern bool PXI2327_WritePortULong(IntPtr hDevice, IntPtr pbPort, UInt32 OffsetBytes, UInt32 Value);
         [DllImport("PXI2327_64.DLL")]
-        public static extern Byte PXI2327_ReadPortByte(IntPtr hDevice, ref Byte pbPort, UInt32 OffsetBytes);
+        public static extern Byte PXI2327_ReadPortByte(IntPtr hDevice, IntPtr pbPort, UInt32 OffsetBytes);
         [DllImport("PXI2327_64.DLL")]
-        public static extern UInt16 PXI2327_ReadPortWord(IntPtr hDevice, ref Byte pbPort, UInt32 OffsetBytes);
+        public static extern UInt16 PXI2327_ReadPortWord(IntPtr hDevice, IntPtr pbPort, UInt32 OffsetBytes);
         [DllImport("PXI2327_64.DLL")]
-        public static extern UInt32 PXI2327_ReadPortULong(IntPtr hDevice, ref Byte pbPort, UInt32 OffsetBytes);
+        public static extern UInt32 PXI2327_ReadPortULong(IntPtr hDevice, IntPtr pbPort, UInt32 OffsetBytes);
         /// <summary>
         /// Pair each event created here with one ReleaseSystemEvent call.
         /// </summary>

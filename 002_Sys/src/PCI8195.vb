@@ -204,74 +204,74 @@ Module PCI8195
    ByRef pbPCIBar As UInt32) As Boolean
 
     ''' <summary>
-    ''' pbLinearAddr is passed by reference, so the native side receives the address of a 16-bit
-    ''' variable rather than its value. The port functions below pass pbPort the same way.
+    ''' pbLinearAddr is passed by value, so the native side receives the base address itself. The
+    ''' port functions below pass pbPort the same way.
     ''' </summary>
     Public Declare Function PCI8195_WriteRegisterByte Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbLinearAddr As UInt16, _
+   ByVal pbLinearAddr As IntPtr, _
    ByVal OffsetByte As UInt32, _
    ByVal Value As Integer) As Boolean
 
     Public Declare Function PCI8195_WriteRegisterWord Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbLinearAddr As UInt16, _
+   ByVal pbLinearAddr As IntPtr, _
    ByVal OffsetBytes As UInt32, _
    ByVal Value As UInt32) As Boolean
 
     Public Declare Function PCI8195_WriteRegisterULong Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbLinearAddr As UInt16, _
+   ByVal pbLinearAddr As IntPtr, _
    ByVal OffsetBytes As UInt32, _
    ByVal Value As UInt32) As Boolean
 
     Public Declare Function PCI8195_ReadRegisterByte Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbLinearAddr As UInt16, _
+   ByVal pbLinearAddr As IntPtr, _
    ByVal OffsetByte As UInt32) As Byte
 
     Public Declare Function PCI8195_ReadRegisterWord Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbLinearAddr As UInt16, _
+   ByVal pbLinearAddr As IntPtr, _
    ByVal OffsetByte As UInt32) As Integer
 
     Public Declare Function PCI8195_ReadRegisterULong Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbLinearAddr As UInt16, _
+   ByVal pbLinearAddr As IntPtr, _
    ByVal OffsetBytes As UInt32) As Integer
 
 
     Public Declare Function PCI8195_WritePortByte Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPort As UInt16, _
+   ByVal pbPort As IntPtr, _
    ByVal OffsetBytes As UInt32, _
    ByVal Value As Byte) As Boolean
 
     Public Declare Function PCI8195_WritePortWord Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPort As UInt16, _
+   ByVal pbPort As IntPtr, _
    ByVal OffsetBytes As UInt32, _
    ByVal Value As Integer) As Boolean
 
     Public Declare Function PCI8195_WritePortULong Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPort As UInt16, _
+   ByVal pbPort As IntPtr, _
    ByVal OffsetBytes As UInt32, _
    ByVal Value As UInt32) As Boolean
 
     Public Declare Function PCI8195_ReadPortByte Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPort As UInt16, _
+   ByVal pbPort As IntPtr, _
    ByVal OffsetBytes As UInt32) As Byte
 
     Public Declare Function PCI8195_ReadPortWord Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPort As UInt16, _
+   ByVal pbPort As IntPtr, _
    ByVal OffsetBytes As UInt32) As Integer
 
     Public Declare Function PCI8195_ReadPortULong Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPort As UInt16, _
+   ByVal pbPort As IntPtr, _
    ByVal OffsetBytes As UInt32) As UInt32
 
 

@@ -49,7 +49,7 @@ Module PXI2390
     '获取测量状态
     Public Declare Function PXI2390_GetMeasureFreSts Lib "PXI2390_64" Alias "PXI2390_GetMeasureFreSts" (ByVal hDevice As Integer, ByRef pCNTStatus As UInteger, ByVal lChannel As Integer) As Boolean
     '获取测量后的结果
-    Public Declare Function PXI2390_GetMeasureFre Lib "PXI2390_64" Alias "PXI2390_GetMeasureFre" (ByVal hDevice As Integer, ByVal lChannel As Integer) As Long
+    Public Declare Function PXI2390_GetMeasureFre Lib "PXI2390_64" Alias "PXI2390_GetMeasureFre" (ByVal hDevice As Integer, ByVal lChannel As Integer) As Integer
     'DO输出设置函数
     Public Declare Function PXI2390_SetDeviceDO Lib "PXI2390_64" Alias "PXI2390_SetDeviceDO" (ByVal hDevice As Integer, ByVal bDOSts As Byte()) As Boolean
     '读DI输入

@@ -22,28 +22,28 @@ Public Class Dam3000MTests
     End Sub
 
     <Theory>
-    <InlineData("0", 0)>
-    <InlineData("1", 4)>
-    Public Sub TheCounterProgramCountsFromTheInitialValueUntilAKey(overflow As String, control As Integer)
+    <InlineData("3", "0", 0)>
+    <InlineData("8", "1", 4)>
+    Public Sub TheCounterProgramCountsFromTheInitialValueUntilAKey(channel As String, overflow As String, control As Integer)
         Using run As New Run(CounterProgram)
             run.Answer("请选择串口", "1")
             run.Answer("请选择波特率", "3")
             run.Answer("请输入设备地址", "1")
-            run.Answer("请输入使能的通道号", "3")
+            run.Answer("请输入使能的通道号", channel)
             run.Answer("请选择溢出控制", overflow)
             run.Answer("请输入计数值最小值", "10")
             run.Answer("请输入计数值最大值", "1000")
             run.Answer("请输入计数初值", "100")
             run.Answer("请输入上限报警值", "900")
             run.Answer("请输入下限报警值", "20")
-            run.WaitFor("ch3:100")
+            run.WaitFor("ch" & channel & ":100")
             run.Type("x")
             run.WaitFor("计数停止！")
             Assert.Equal(0, run.Exit())
             Assert.DoesNotContain("失败", run.Output)
-            ' Channel 3's control register, 80 + 3, holds the overflow mode in bit 2.
+            ' Channel n's control register, 80 + n - 1, holds the overflow mode in bit 2.
             Dim registers = IO.File.ReadAllBytes(IO.Path.Combine(run.Registers, "DAM3000M-COM1-1.reg"))
-            Assert.Equal(control, BitConverter.ToUInt16(registers, 83 * 2))
+            Assert.Equal(control, BitConverter.ToUInt16(registers, (79 + CInt(channel)) * 2))
         End Using
     End Sub
 

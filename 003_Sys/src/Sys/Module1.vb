@@ -65,7 +65,7 @@ Module Module1
         Dim Chn As Integer = Convert.ToInt32(Console.ReadLine())
         Dim CountControl As UInt16 = 0
         'CH1-CH8的门控引脚为DIO0-DIO7，选择脉冲上升沿启动计数
-        DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 80 + Chn, CountControl)
+        DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 80 + Chn - 1, CountControl)
         '1、3、5、7通道只有1个计数，2、4、6、8通道有16位计数和32位计数
         '2、4、6、8通道将32位计数器的D15置1
         If ((Chn Mod 2) = 0) Then
@@ -83,7 +83,7 @@ Module Module1
         Dim OverFlowControl As UInt16 = System.Convert.ToUInt16(Console.ReadLine())
         ' The overflow mode sits in bit 2, so choosing 1 gives the value 4.
         CountControl = CountControl Or (OverFlowControl << 2)
-        DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 80 + Chn, CountControl)
+        DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 80 + Chn - 1, CountControl)
 
         '***********设置计数值的最小值，最大值，初值***********
         '设置最小值
@@ -91,16 +91,16 @@ Module Module1
         Dim DownCount As Integer = Convert.ToInt32(Console.ReadLine())
 
 
-        ' Each channel's 32-bit value takes two 16-bit registers, hence the 2*Chn stride; with
-        ' Chn=3 the minimum goes to register 70.
-        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 64 + 2 * Chn, 1, DownCount)
+        ' Each channel's 32-bit value takes two 16-bit registers, hence the 2*(Chn-1) stride; with
+        ' Chn=3 the minimum goes to register 68.
+        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 64 + 2 * (Chn - 1), 1, DownCount)
         If (bIsExit = False) Then
             Console.WriteLine("设置计数值最小值失败！")
             Return
         End If
 
         ' Reading back replaces the typed value with what the module actually holds.
-        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 64 + 2 * Chn, 1, DownCount)
+        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 64 + 2 * (Chn - 1), 1, DownCount)
         If (bIsExit = False) Then
             Console.WriteLine("获取计数值最小值失败！")
             Return
@@ -109,14 +109,14 @@ Module Module1
         Console.WriteLine("请输入计数值最大值：")
         Dim UpCount As Integer = Convert.ToInt32(Console.ReadLine())
 
-        ' The maximum block starts at 32; Chn=3 gives register 38.
-        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 32 + 2 * Chn, 1, UpCount)
+        ' The maximum block starts at 32; Chn=3 gives register 36.
+        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 32 + 2 * (Chn - 1), 1, UpCount)
         If (bIsExit = False) Then
             Console.WriteLine("设置计数值最大值失败！")
             Return
         End If
 
-        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 32 + 2 * Chn, 1, UpCount)
+        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 32 + 2 * (Chn - 1), 1, UpCount)
         If (bIsExit = False) Then
             Console.WriteLine("获取计数值最大值失败！")
             Return
@@ -126,14 +126,14 @@ Module Module1
         Console.WriteLine("请输入计数初值：")
         Dim InitialValue As Integer = Convert.ToInt32(Console.ReadLine())
 
-        ' The initial-value block starts at 16; Chn=3 gives register 22.
-        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 16 + 2 * Chn, 1, InitialValue)
+        ' The initial-value block starts at 16; Chn=3 gives register 20.
+        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 16 + 2 * (Chn - 1), 1, InitialValue)
         If (bIsExit = False) Then
             Console.WriteLine("设置计数初值失败！")
             Return
         End If
 
-        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 16 + 2 * Chn, 1, InitialValue)
+        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 16 + 2 * (Chn - 1), 1, InitialValue)
         If (bIsExit = False) Then
             Console.WriteLine("获取计数初值失败！")
             Return
@@ -143,8 +143,8 @@ Module Module1
         '***********设置报警方式，负的报警值或0为关闭报警，正数为有报警时计数停止***********
 
         '设置上限报警值
-        Dim UpAlarmEnable As UInt16 = 1 << Chn
-        ' The enable mask has one bit per channel, so Chn=3 writes 8. An alarm setup failure is
+        Dim UpAlarmEnable As UInt16 = 1 << (Chn - 1)
+        ' The enable mask has one bit per channel, so Chn=3 writes 4. An alarm setup failure is
         ' only reported, and setup goes on.
         bIsExit = DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 99, UpAlarmEnable)
         If (bIsExit = False) Then
@@ -154,19 +154,19 @@ Module Module1
         Console.WriteLine("请输入上限报警值：")
         Dim UpAlarmValue As Integer = Convert.ToInt32(Console.ReadLine())
 
-        ' The upper alarm block starts at 160 and the lower one at 192; Chn=3 gives 166 and 198.
-        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 160 + (Chn * 2), 1, UpAlarmValue)
+        ' The upper alarm block starts at 160 and the lower one at 192; Chn=3 gives 164 and 196.
+        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 160 + ((Chn - 1) * 2), 1, UpAlarmValue)
         If (bIsExit = False) Then
             Console.WriteLine("设置上限报警值失败")
         End If
 
-        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 160 + (Chn * 2), 1, UpAlarmValue)
+        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 160 + ((Chn - 1) * 2), 1, UpAlarmValue)
         If (bIsExit = False) Then
             Console.WriteLine("获取上限报警值失败")
         End If
 
         '设置下限报警值
-        Dim DownAlarmEnable As UInt16 = 1 << Chn
+        Dim DownAlarmEnable As UInt16 = 1 << (Chn - 1)
         bIsExit = DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 100, DownAlarmEnable)
         If (bIsExit = False) Then
             Console.WriteLine("设置下限报警使能失败")
@@ -175,12 +175,12 @@ Module Module1
         Console.WriteLine("请输入下限报警值：")
         Dim DownAlarmValue As Integer = Convert.ToInt32(Console.ReadLine())
 
-        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 192 + (Chn * 2), 1, DownAlarmValue)
+        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 192 + ((Chn - 1) * 2), 1, DownAlarmValue)
         If (bIsExit = False) Then
             Console.WriteLine("设置下限报警值失败")
         End If
 
-        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 192 + (Chn * 2), 1, DownAlarmValue)
+        bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 192 + ((Chn - 1) * 2), 1, DownAlarmValue)
         If (bIsExit = False) Then
             Console.WriteLine("获取下限报警值失败")
         End If
@@ -193,7 +193,7 @@ Module Module1
         End If
 
         '***********计数使能***********
-        Dim CountEnable As UInt16 = 1 << Chn
+        Dim CountEnable As UInt16 = 1 << (Chn - 1)
         bIsExit = DAM3000M.DAM3000M_WriteSingleReg(btDevHnd, DevAddress, 98, CountEnable)
         If (bIsExit = True) Then
             Console.WriteLine("计数开始：")
@@ -202,9 +202,9 @@ Module Module1
             Return
         End If
 
-        ' This is written after counting is enabled, so the live count register at 2*Chn starts
+        ' This is written after counting is enabled, so the live count register at 2*(Chn-1) starts
         ' from the initial value.
-        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 0 + (2 * Chn), 1, InitialValue)
+        bIsExit = DAM3000M.DAM3000M_WriteMultiRegsUInt32(btDevHnd, DevAddress, 0 + (2 * (Chn - 1)), 1, InitialValue)
         If (bIsExit = False) Then
             Console.WriteLine("重置计数值失败！")
             Return
@@ -214,7 +214,7 @@ Module Module1
         ' waiting.
         While (0 = _kbhit())
             '读取某一通道的计数值
-            bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 0 + (2 * Chn), 1, nInitialValue)
+            bIsExit = DAM3000M.DAM3000M_ReadMultiRegsUInt32(btDevHnd, DevAddress, 0 + (2 * (Chn - 1)), 1, nInitialValue)
             If (bIsExit = False) Then
                 Console.WriteLine("获取计数值失败！")
                 Return

@@ -195,7 +195,7 @@ namespace Sys
         [DllImport("PCI2010_64.DLL")]
         public extern static bool PCI2010_InitDeviceDmaAD(IntPtr hDevice,
                                              IntPtr hDmaEvent,
-                                             [Out]uint[,] ADBuffer,
+                                             IntPtr ADBuffer,//address of a uint[,] that the caller keeps pinned until the DMA is released
                                              int nReadSizeWords,//Count the number of data that can be read(unit,D32)
                                              int nSegmentCount,
                                              int nSegmentSizeWords,

@@ -115,13 +115,14 @@ namespace Sys
         public static extern bool PCI2010_ReleaseDeviceIntAD(IntPtr hDevice);
 
         /// <summary>
-        /// ADBuffer is a two-dimensional managed array, one row per segment; with nSegmentCount at
-        /// most PCI2010_MAX_SEGMENT_COUNT, the row count should match nSegmentCount and the row
-        /// length nSegmentSizeWords. The marshaller pins the array only for this call, so the
-        /// driver must not keep writing into it after the call returns.
+        /// ADBuffer is the address of a two-dimensional UInt32 array, one row per segment; with
+        /// nSegmentCount at most PCI2010_MAX_SEGMENT_COUNT, the row count should match nSegmentCount
+        /// and the row length nSegmentSizeWords. The driver keeps writing into it after the call
+        /// returns, so the caller pins the array (GCHandle, GCHandleType.Pinned) until the DMA is
+        /// released.
         /// </summary>
         [DllImport("PCI2010_32.DLL")]
-        public static extern bool PCI2010_InitDeviceDmaAD(IntPtr hDevice, IntPtr hDmaEvent, UInt32[,] ADBuffer, int nReadSizeWords, int nSegmentCount, int nSegmentSizeWords, ref PCI2010_PARA_AD pADPara);
+        public static extern bool PCI2010_InitDeviceDmaAD(IntPtr hDevice, IntPtr hDmaEvent, IntPtr ADBuffer, int nReadSizeWords, int nSegmentCount, int nSegmentSizeWords, ref PCI2010_PARA_AD pADPara);
         [DllImport("PCI2010_32.DLL")]
         public static extern bool PCI2010_StartDeviceDmaAD(IntPtr hDevice);
         [DllImport("PCI2010_32.DLL")]

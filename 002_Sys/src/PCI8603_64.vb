@@ -107,9 +107,9 @@ Module PCI8603_64
 		Dim Gains As Integer
 		Dim InputRange As Integer
 		Dim TriggerMode As Integer
+		Dim TriggerSource As Integer
 		Dim TriggerType As Integer
 		Dim TriggerDir As Integer
-		Dim TriggerSource As Integer
 		Dim TrigLevelVolt As Integer
 		Dim TrigWindow As Integer
 		Dim ClockSource As Integer

@@ -148,16 +148,16 @@ Module PCI8603
         'AD触发源
         '0:DtrTrigger开关量(DTR)触发AD
         '1:AtrTrigger模拟量(ATR)触发AD
-        Public TriggerType  As Integer
+        Public TriggerSource  As Integer
         'AD触发类型
         '0.上升沿或者下降沿触发
         '1.正向或者反向脉冲触发
-        Public TriggerDir  As Integer
+        Public TriggerType  As Integer
         'AD触发方向   //TriggerMode==AtrTrigger有效
         '0.反向脉冲/下降沿触发
         '1.正向脉冲/上升沿触发
         '2.正负向脉冲/上升沿和下降沿触发
-        Public TriggerSource  As Integer
+        Public TriggerDir  As Integer
         '预留，与触发电平相关
         Public TrigLevelVolt  As Integer
 

@@ -371,40 +371,40 @@ namespace  Sys
 
 		/*-------------------GetDeviceBar-------------------*/     
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_GetDeviceBar( IntPtr hDevice, ref Byte pulPCIBar );
+		extern static public Int32 PCIE9676_GetDeviceBar( IntPtr hDevice, IntPtr[] pulPCIBar );
         /*------------------register and port io-----------------------*/
         [DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_WriteRegisterByte(IntPtr hDevice, ref byte    LinearAddr, UInt32  OffsetBytes, Byte  Value );
+		extern static public Int32 PCIE9676_WriteRegisterByte(IntPtr hDevice, IntPtr    LinearAddr, UInt32  OffsetBytes, Byte  Value );
 		/// <summary>
 		/// Word and ULONG writes take 16-bit and 32-bit values at a byte offset from LinearAddr, so
 		/// an offset counts bytes, not elements.
 		/// </summary>
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_WriteRegisterWord(IntPtr hDevice, ref byte   LinearAddr , UInt32  OffsetBytes, UInt16  Value );		
+		extern static public Int32 PCIE9676_WriteRegisterWord(IntPtr hDevice, IntPtr   LinearAddr , UInt32  OffsetBytes, UInt16  Value );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_WriteRegisterULONG(IntPtr hDevice, ref byte   LinearAddr, UInt32  OffsetBytes, UInt32 Value );		
+		extern static public Int32 PCIE9676_WriteRegisterULONG(IntPtr hDevice, IntPtr   LinearAddr, UInt32  OffsetBytes, UInt32 Value );		
 		/// <summary>
 		/// The read functions return the data itself, not a status code as most other calls here
 		/// do.
 		/// </summary>
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public byte PCIE9676_ReadRegisterByte( IntPtr hDevice, ref byte    LinearAddr, UInt32  OffsetBytes );		
+		extern static public byte PCIE9676_ReadRegisterByte( IntPtr hDevice, IntPtr    LinearAddr, UInt32  OffsetBytes );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public UInt16 PCIE9676_ReadRegisterWord( IntPtr hDevice, ref byte    LinearAddr, UInt32  OffsetBytes );		
+		extern static public UInt16 PCIE9676_ReadRegisterWord( IntPtr hDevice, IntPtr    LinearAddr, UInt32  OffsetBytes );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public UInt32 PCIE9676_ReadRegisterULONG( IntPtr hDevice, ref byte   LinearAddr, UInt32  OffsetBytes );
+		extern static public UInt32 PCIE9676_ReadRegisterULONG( IntPtr hDevice, IntPtr   LinearAddr, UInt32  OffsetBytes );
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_WritePortByte( IntPtr hDevice, ref byte nPort, Byte Value );
+		extern static public Int32 PCIE9676_WritePortByte( IntPtr hDevice, IntPtr nPort, Byte Value );
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_WritePortWord( IntPtr hDevice, ref byte nPort, UInt16  Value );		
+		extern static public Int32 PCIE9676_WritePortWord( IntPtr hDevice, IntPtr nPort, UInt16  Value );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_WritePortULONG( IntPtr hDevice, ref byte nPort, UInt32 Value );
+		extern static public Int32 PCIE9676_WritePortULONG( IntPtr hDevice, IntPtr nPort, UInt32 Value );
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public byte PCIE9676_ReadPortByte( IntPtr hDevice, ref byte nPort );		
+		extern static public byte PCIE9676_ReadPortByte( IntPtr hDevice, IntPtr nPort );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public UInt16 PCIE9676_ReadPortWord( IntPtr hDevice, ref byte nPort );		
+		extern static public UInt16 PCIE9676_ReadPortWord( IntPtr hDevice, IntPtr nPort );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public UInt32 PCIE9676_ReadPortULONG( IntPtr hDevice, ref byte nPort );
+		extern static public UInt32 PCIE9676_ReadPortULONG( IntPtr hDevice, IntPtr nPort );
 
 		/*======================弁富オ?================*/
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]

@@ -584,7 +584,7 @@ namespace Sys
 		/// <param name="pulPCIBar">The memory space of device</param>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int PCIE9676_GetDeviceBar(IntPtr hDevice,ref byte pulPCIBar);
+		public static extern int PCIE9676_GetDeviceBar(IntPtr hDevice,IntPtr[] pulPCIBar);
 
 		/// <summary>Write 8 bit number to device</summary>
 		/// <param name="LinearAddr">the device memory pointer.to use PCIE9676_GetDeviceBar function get it</param>
@@ -592,67 +592,67 @@ namespace Sys
 		/// <param name="Value">8 bit number</param>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int   PCIE9676_WriteRegisterByte(IntPtr hDevice, ref byte LinearAddr, uint OffsetBytes,  byte Value);
+		public static extern int   PCIE9676_WriteRegisterByte(IntPtr hDevice, IntPtr LinearAddr, uint OffsetBytes,  byte Value);
 
 		/// <summary>Write 16 bit number to device</summary>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int   PCIE9676_WriteRegisterWord(IntPtr hDevice, ref byte LinearAddr, uint OffsetBytes,  ushort Value);
+		public static extern int   PCIE9676_WriteRegisterWord(IntPtr hDevice, IntPtr LinearAddr, uint OffsetBytes,  ushort Value);
 
 		/// <summary>Write 32 bit number to device</summary>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int   PCIE9676_WriteRegisterULONG(IntPtr hDevice, ref byte LinearAddr, uint OffsetBytes,  uint Value);
+		public static extern int   PCIE9676_WriteRegisterULONG(IntPtr hDevice, IntPtr LinearAddr, uint OffsetBytes,  uint Value);
 
 		/// <summary>Read 8 bit number from device</summary>
 		/// <param name="LinearAddr">the device memory pointer</param>
 		/// <param name="OffsetBytes">Address offset(bytes）</param>
 		/// <returns>Return the value read</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern byte  PCIE9676_ReadRegisterByte(IntPtr hDevice, ref byte LinearAddr, uint OffsetBytes);
+		public static extern byte  PCIE9676_ReadRegisterByte(IntPtr hDevice, IntPtr LinearAddr, uint OffsetBytes);
 
 		/// <summary>Read 16 bit number from device</summary>
 		/// <returns>Return the value read</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern ushort PCIE9676_ReadRegisterWord(IntPtr hDevice, ref byte LinearAddr, uint OffsetBytes);
+		public static extern ushort PCIE9676_ReadRegisterWord(IntPtr hDevice, IntPtr LinearAddr, uint OffsetBytes);
 
 		/// <summary>Read 32 bit number from device</summary>
 		/// <returns>Return the value read</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern uint  PCIE9676_ReadRegisterULONG(IntPtr hDevice, ref byte LinearAddr, uint OffsetBytes);
+		public static extern uint  PCIE9676_ReadRegisterULONG(IntPtr hDevice, IntPtr LinearAddr, uint OffsetBytes);
 		
 		/// <summary>Write 8 bit number to IO port</summary>
 		/// <param name="nPort">the device IO address,to use PCIE9676_GetDeviceBar function get it</param>
 		/// <param name="Value">8 bit number</param>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int   PCIE9676_WritePortByte(IntPtr hDevice, ref byte nPort, byte Value);
+		public static extern int   PCIE9676_WritePortByte(IntPtr hDevice, IntPtr nPort, byte Value);
 		
 		/// <summary>Write 16 bit number to IO port</summary>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int   PCIE9676_WritePortWord(IntPtr hDevice, ref byte nPort, ushort Value);
+		public static extern int   PCIE9676_WritePortWord(IntPtr hDevice, IntPtr nPort, ushort Value);
 		
 		/// <summary>Write 32 bit number to IO port</summary>
 		/// <returns>Return 0</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int   PCIE9676_WritePortULONG(IntPtr hDevice, ref byte nPort, uint Value);
+		public static extern int   PCIE9676_WritePortULONG(IntPtr hDevice, IntPtr nPort, uint Value);
 		
 		/// <summary>Read 8 bit number from IO port</summary>
 		/// <param name="nPort">the device IO address</param>
 		/// <returns>Return the value read</returns> 
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern byte  PCIE9676_ReadPortByte(IntPtr hDevice, ref byte nPort);
+		public static extern byte  PCIE9676_ReadPortByte(IntPtr hDevice, IntPtr nPort);
 		
 		/// <summary>Read 16 bit number from IO port</summary>
 		/// <returns>Return the value read</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern ushort PCIE9676_ReadPortWord(IntPtr hDevice, ref byte nPort);
+		public static extern ushort PCIE9676_ReadPortWord(IntPtr hDevice, IntPtr nPort);
 		
 		/// <summary>Read 32 bit number from IO port</summary>
 		/// <returns>Return the value read</returns>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern uint  PCIE9676_ReadPortULONG(IntPtr hDevice, ref byte nPort);
+		public static extern uint  PCIE9676_ReadPortULONG(IntPtr hDevice, IntPtr nPort);
 
 		/// <summary>Create event object</summary>
 		/// <returns>Return event object handle</returns>

@@ -391,7 +391,7 @@ namespace Sys
         public static extern int RTU6XXX_SaveIPAddress(string szIP);     // 保存搜索到的IP地址
         //读取IP
         [DllImport("RTU6XXX_32.dll")]
-        public static extern int RTU6XXX_LoadIPAddress(string szIP);   // 读取保存的IP地址
+        public static extern int RTU6XXX_LoadIPAddress(System.Text.StringBuilder szIP);   // 读取保存的IP地址
         //以太网专用读写
         //以太网设备的数据输出函数		
         [DllImport("RTU6XXX_32.dll")]

@@ -68,7 +68,7 @@ Module PCI2321
     Public Declare Function PCI2321_GetDeviceIntCount Lib "PCI2321_64" Alias "PCI2321_GetDeviceIntCount" (ByVal hDevice As Integer) As Integer
     Public Declare Function PCI2321_ReleaseDeviceInt Lib "PCI2321_64" Alias "PCI2321_ReleaseDeviceInt" (ByVal hDevice As Integer) As Boolean
 
-    Public Declare Function PCI2321_GetDeviceBar Lib "PCI2321_64" Alias "PCI2321_GetDeviceBar" (ByVal hDevice As Integer, ByRef pbPCIBar As Integer) As Boolean
+    Public Declare Function PCI2321_GetDeviceBar Lib "PCI2321_64" Alias "PCI2321_GetDeviceBar" (ByVal hDevice As Integer, ByVal pbPCIBar() As Long) As Boolean
     Public Declare Function PCI2321_GetDevVersion Lib "PCI2321_64" Alias "PCI2321_GetDevVersion" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
     ''' <summary>
     ''' pbPort is a VB Long, which is 64 bits wide, while hDevice is a 32-bit Integer.

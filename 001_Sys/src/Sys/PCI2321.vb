@@ -67,7 +67,7 @@ Public Const PCI2321_INT2SRC_INCNT = &H2
     Declare Function PCI2321_ReleaseDeviceInt Lib "PCI2321_32" (ByVal hDevice As Integer) As Boolean
 
 'Misc Function
-    Declare Function PCI2321_GetDeviceBar Lib "PCI2321_32" (ByVal hDevice As Integer, ByRef pbPCIBar As Integer) As Boolean
+    Declare Function PCI2321_GetDeviceBar Lib "PCI2321_32" (ByVal hDevice As Integer, ByVal pbPCIBar() As Integer) As Boolean
     ''' <summary>
     ''' Both versions are written into unsigned 32-bit UInteger variables passed ByRef.
     ''' </summary>

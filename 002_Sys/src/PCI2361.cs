@@ -129,30 +129,30 @@ namespace Sys
 
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_GetDeviceBar")]
-		public static extern  int PCI2361_GetDeviceBar(IntPtr hDevice, ref int pbPCIBar);
+		public static extern  int PCI2361_GetDeviceBar(IntPtr hDevice, int[] pbPCIBar);
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_WritePortByte")]
-		public static extern int PCI2361_WritePortByte (IntPtr hDevice, ref byte nPort, byte Value);
+		public static extern int PCI2361_WritePortByte (IntPtr hDevice, uint nPort, byte Value);
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_WritePortWord")]
-		public static extern int PCI2361_WritePortWord (IntPtr hDevice, ref byte nPort, UInt16 Value);
+		public static extern int PCI2361_WritePortWord (IntPtr hDevice, uint nPort, UInt16 Value);
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_WritePortULong")]
-		public static extern int PCI2361_WritePortULong (IntPtr hDevice, ref byte nPort, UInt32 Value);
+		public static extern int PCI2361_WritePortULong (IntPtr hDevice, uint nPort, UInt32 Value);
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_ReadPortByte")]
-		private static extern byte PCI2361_ReadPortByteNative (IntPtr hDevice, ref byte nPort);
+		private static extern byte PCI2361_ReadPortByteNative (IntPtr hDevice, uint nPort);
 
-		public static IntPtr PCI2361_ReadPortByte (IntPtr hDevice, ref byte nPort)
+		public static IntPtr PCI2361_ReadPortByte (IntPtr hDevice, uint nPort)
 		{
-			return (IntPtr)PCI2361_ReadPortByteNative(hDevice, ref nPort);
+			return (IntPtr)PCI2361_ReadPortByteNative(hDevice, nPort);
 		}
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_ReadPortWord")]
-		public static extern int PCI2361_ReadPortWord (IntPtr hDevice, ref byte nPort);
+		public static extern int PCI2361_ReadPortWord (IntPtr hDevice, uint nPort);
 
 		[DllImport("PCI2361_64.DLL", EntryPoint = "PCI2361_ReadPortULong")]
-		public static extern int PCI2361_ReadPortULong (IntPtr hDevice, ref byte nPort);
+		public static extern int PCI2361_ReadPortULong (IntPtr hDevice, uint nPort);
 
 		/// <summary>
 		/// Pair each event from here with PCI2361_ReleaseSystemEvent.

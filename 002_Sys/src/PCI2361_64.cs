@@ -113,7 +113,7 @@ namespace Sys
 
         // Use Device Function
         [DllImport("PCI2361_64", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-        public static extern int PCI2361_GetDeviceBar(int hDevice, ref int pbPCIBar);
+        public static extern int PCI2361_GetDeviceBar(int hDevice, int[] pbPCIBar);
 
         [DllImport("PCI2361_64", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
         public static extern int PCI2361_WritePortByte(int hDevice, uint nPort, byte Value);

@@ -46,7 +46,7 @@ Module PCI2361
     Public Declare Function PCI2361_GetDeviceDIL Lib "PCI2361_32" (ByVal hDevice As Integer, ByRef pPara As PCI2361_PARA_DI) As Integer
     Public Declare Function PCI2361_GetDeviceDIH Lib "PCI2361_32" (ByVal hDevice As Integer, ByRef pPara As PCI2361_PARA_DI) As Integer
 
-    Public Declare Function PCI2361_GetDeviceBar Lib "PCI2361_32" (ByVal hDevice As Integer, ByRef pbPCIBar As Integer) As Integer
+    Public Declare Function PCI2361_GetDeviceBar Lib "PCI2361_32" (ByVal hDevice As Integer, ByVal pbPCIBar() As Integer) As Integer
 
     ''' <summary>
     ''' The Value type sets the access width: 8 bits for Byte, 16 for Word, 32 for ULong.

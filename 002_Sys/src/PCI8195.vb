@@ -201,7 +201,7 @@ Module PCI8195
 
     Public Declare Function PCI8195_GetDeviceBar Lib "PCI8195_64" _
    (ByVal hDevice As IntPtr, _
-   ByRef pbPCIBar As UInt32) As Boolean
+   ByVal pbPCIBar() As IntPtr) As Boolean
 
     ''' <summary>
     ''' pbLinearAddr is passed by value, so the native side receives the base address itself. The

@@ -317,7 +317,7 @@ Friend Module PCI8552
     '   BOOL:   TRUE   Non-zero: Linear address 0: failure  
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_GetDeviceBar(ByVal hDevice As Integer, ByRef pulPCIBar As SByte) As Boolean
+    Public Function PCI8552_GetDeviceBar(ByVal hDevice As Integer, ByVal pulPCIBar() As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -346,7 +346,7 @@ Friend Module PCI8552
     ' BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterByte(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Function PCI8552_WriteRegisterByte(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -361,7 +361,7 @@ Friend Module PCI8552
     '   BOOL:    TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterWord(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Function PCI8552_WriteRegisterWord(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -376,7 +376,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterUInt32(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Function PCI8552_WriteRegisterUInt32(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -390,7 +390,7 @@ Friend Module PCI8552
     '   — UINT8:           Register value
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadRegisterByte(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As Byte
+    Public Function PCI8552_ReadRegisterByte(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
     End Function
 
     '/***************************************************************************** 
@@ -404,7 +404,7 @@ Friend Module PCI8552
     '   UINT16: Register values
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadRegisterWord(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UShort
+    Public Function PCI8552_ReadRegisterWord(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
     End Function
 
     '/***************************************************************************** 
@@ -418,7 +418,7 @@ Friend Module PCI8552
     '   UINT32: Register values
     '****************************************************************************/ 
     <DllImport("PCI8552_64", EntryPoint:="PCI8552_ReadRegisterULong", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterULong(ByVal hDevice As Integer, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInteger) As UInteger
+    Public Function PCI8552_WriteRegisterULong(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
     End Function
 
     '/***************************************************************************** 
@@ -433,7 +433,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WritePortByte(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Function PCI8552_WritePortByte(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
     End Function
 
     '    /*****************************************************************************
@@ -448,7 +448,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WritePortWord(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Function PCI8552_WritePortWord(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
     End Function
 
     '        /*****************************************************************************
@@ -463,7 +463,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WritePortUInt32(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Function PCI8552_WritePortUInt32(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
     End Function
 
     '        /*****************************************************************************
@@ -476,7 +476,7 @@ Friend Module PCI8552
     '  port value
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadPortByte(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As Byte
+    Public Function PCI8552_ReadPortByte(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As Byte
     End Function
 
     '        /*****************************************************************************
@@ -489,7 +489,7 @@ Friend Module PCI8552
     '  port value
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadPortWord(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UShort
+    Public Function PCI8552_ReadPortWord(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UShort
     End Function
 
     '        /*****************************************************************************
@@ -502,7 +502,7 @@ Friend Module PCI8552
     '  port value
     '****************************************************************************/ 
     <DllImport("PCI8552_64", EntryPoint:="PCI8552_ReadPortULong", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadRegisterULong(ByVal hDevice As Integer, ByRef nPort As SByte, ByVal offserBytes As UInteger) As UInteger
+    Public Function PCI8552_ReadRegisterULong(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
     End Function
 
     '        /*****************************************************************************

@@ -50,41 +50,41 @@ Partial Module PCI8552
     Public Declare Function PCI8552_ResetParaAD Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef pADPara As PCI8552_PARA_AD) As Boolean
 
     ''' <summary>
-    ''' Like the register and port calls below, this takes its address argument as a ByRef SByte.
-    ''' The native side therefore receives a pointer, not a value.
+    ''' Fills pulPCIBar with the bar addresses; the register and port calls below take one of them
+    ''' by value as their base.
     ''' </summary>
-    Public Declare Function PCI8552_GetDeviceBar Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef pulPCIBar As SByte) As Boolean
+    Public Declare Function PCI8552_GetDeviceBar Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal pulPCIBar() As IntPtr) As Boolean
 
     '获取版本号
     Public Declare Function PCI8552_GetDevVersion Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Boolean
 
 
     '写寄存器8位值
-    Public Declare Function PCI8552_WriteRegisterByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8552_WriteRegisterByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
     '写寄存器16位值
-    Public Declare Function PCI8552_WriteRegisterWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
+    Public Declare Function PCI8552_WriteRegisterWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
     '写寄存器UInt32位值
-    Public Declare Function PCI8552_WriteRegisterUInt32 Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
+    Public Declare Function PCI8552_WriteRegisterUInt32 Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
 
     '从寄存器中读取8位值
-    Public Declare Function PCI8552_ReadRegisterByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32) As Byte
+    Public Declare Function PCI8552_ReadRegisterByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As Byte
     '从寄存器中读取16位值
-    Public Declare Function PCI8552_ReadRegisterWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32) As UInt16
+    Public Declare Function PCI8552_ReadRegisterWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As UInt16
     '从寄存器中读取UInt32位值
-    Public Declare Function PCI8552_WriteRegisterULong Lib "PCI8552_32" Alias "PCI8552_ReadRegisterULong" (ByVal hDevice As Int32, ByRef LinearAddr As SByte, ByVal OffsetBytes As UInt32) As UInt32
+    Public Declare Function PCI8552_WriteRegisterULong Lib "PCI8552_32" Alias "PCI8552_ReadRegisterULong" (ByVal hDevice As Int32, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As UInt32
 
     '写8位端口
-    Public Declare Function PCI8552_WritePortByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8552_WritePortByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal nPort As IntPtr, ByVal offserBytes As UInt32, ByVal Value As Byte) As Boolean
     '写16位端口
-    Public Declare Function PCI8552_WritePortWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32, ByVal Value As UInt16) As Boolean
+    Public Declare Function PCI8552_WritePortWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal nPort As IntPtr, ByVal offserBytes As UInt32, ByVal Value As UInt16) As Boolean
     '写UInt32端口
-    Public Declare Function PCI8552_WritePortUInt32 Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32, ByVal Value As UInt32) As Boolean
+    Public Declare Function PCI8552_WritePortUInt32 Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal nPort As IntPtr, ByVal offserBytes As UInt32, ByVal Value As UInt32) As Boolean
     '从端口中读取8位值
-    Public Declare Function PCI8552_ReadPortByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32) As Byte
+    Public Declare Function PCI8552_ReadPortByte Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal nPort As IntPtr, ByVal offserBytes As UInt32) As Byte
     '从端口中读取16位值
-    Public Declare Function PCI8552_ReadPortWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32) As UInt16
+    Public Declare Function PCI8552_ReadPortWord Lib "PCI8552_32" (ByVal hDevice As Int32, ByVal nPort As IntPtr, ByVal offserBytes As UInt32) As UInt16
     '从端口中读取UInt32位值
-    Public Declare Function PCI8552_ReadRegisterULong Lib "PCI8552_32" Alias "PCI8552_ReadPortULong" (ByVal hDevice As Int32, ByRef nPort As SByte, ByVal offserBytes As UInt32) As UInt32
+    Public Declare Function PCI8552_ReadRegisterULong Lib "PCI8552_32" Alias "PCI8552_ReadPortULong" (ByVal hDevice As Int32, ByVal nPort As IntPtr, ByVal offserBytes As UInt32) As UInt32
 
 
     ''' <summary>

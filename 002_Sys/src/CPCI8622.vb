@@ -66,25 +66,25 @@ Module CPCI8622
     ''' <summary>
     ''' RegisterID selects one of the CPCI8622_REG_* spaces, 0 through 3.
     ''' </summary>
-    Declare Function CPCI8622_GetDeviceAddr Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByRef LinearAddr As Integer, ByRef PhysAddr As Integer, ByVal RegisterID As Short) As Boolean
-    Declare Function CPCI8622_WriteRegisterByte Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer, ByVal Value As Byte) As Boolean
-    Declare Function CPCI8622_WriteRegisterWord Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer, ByVal Value As Short) As Boolean
+    Declare Function CPCI8622_GetDeviceAddr Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByRef LinearAddr As IntPtr, ByRef PhysAddr As IntPtr, ByVal RegisterID As Short) As Boolean
+    Declare Function CPCI8622_WriteRegisterByte Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As Integer, ByVal Value As Byte) As Boolean
+    Declare Function CPCI8622_WriteRegisterWord Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As Integer, ByVal Value As Short) As Boolean
     ''' <summary>
     ''' Value is a signed 32-bit Integer, so register values above &amp;H7FFFFFFF go in as their bit
     ''' pattern. For example, &amp;H80000000 is passed as -2147483648.
     ''' </summary>
-    Declare Function CPCI8622_WriteRegisterUinteger Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
+    Declare Function CPCI8622_WriteRegisterUinteger Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
     ''' <summary>
     ''' These register reads return the value itself rather than a Boolean, so a failed read cannot
     ''' be told apart from real data.
     ''' </summary>
-    Declare Function CPCI8622_ReadRegisterByte Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer) As Byte
+    Declare Function CPCI8622_ReadRegisterByte Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As Integer) As Byte
     ''' <summary>
     ''' The word comes back as a signed Short, so &amp;HFFFF reads as -1. Widen it to Integer and
     ''' mask with And &amp;HFFFF to get 65535.
     ''' </summary>
-    Declare Function CPCI8622_ReadRegisterWord Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer) As Short
-    Declare Function CPCI8622_ReadRegisterUinteger Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As Integer, ByVal OffsetBytes As Integer) As Integer
+    Declare Function CPCI8622_ReadRegisterWord Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As Integer) As Short
+    Declare Function CPCI8622_ReadRegisterUinteger Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As Integer) As Integer
 
     Declare Function CPCI8622_WritePortByte Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal nPort As Short, ByVal Value As Byte) As Boolean
     ''' <summary>

@@ -35,7 +35,7 @@ namespace Sys
 
 		// Token: 0x060002AD RID: 685
 		[System.Runtime.InteropServices.DllImport("PXI2512_64.DLL")]
-		public static extern int PXI2512_GetDeviceAddr(IntPtr hDevice, uint LinearAddr, uint PhysAddr, int RegisterID);
+		public static extern int PXI2512_GetDeviceAddr(IntPtr hDevice, ref uint LinearAddr, ref uint PhysAddr, int RegisterID);
 
 		// Token: 0x060002AE RID: 686
 		[System.Runtime.InteropServices.DllImport("PXI2512_64.DLL")]

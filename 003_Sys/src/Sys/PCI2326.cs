@@ -514,14 +514,14 @@ namespace Sys
         // RETURNS     Success TRUE,otherwise FALSE
 
         [DllImport("PCI2326_32.DLL")]
-        public static extern int PCI2326_SaveParaInt(IntPtr hDevice, ref String strParaName, int nValue);
+        public static extern int PCI2326_SaveParaInt(IntPtr hDevice, String strParaName, int nValue);
 
         // PARAMETERS  hDevice, Device handle
         //             strParaName, Name
         //             nDefaultVal, Default Value
 
         [DllImport("PCI2326_32.DLL")]
-        public static extern UInt32 PCI2326_LoadParaInt(IntPtr hDevice, ref String strParaName, int nDefaultVal);
+        public static extern UInt32 PCI2326_LoadParaInt(IntPtr hDevice, String strParaName, int nDefaultVal);
 
         // PARAMETERS  hDevice, Device handle
         //             strParaName, Name
@@ -529,7 +529,7 @@ namespace Sys
         // RETURNS     Success TRUE,otherwise FALSE
 
         [DllImport("PCI2326_32.DLL")]
-        public static extern int PCI2326_SaveParaString(IntPtr hDevice, ref String strParaName, ref String strParaVal);
+        public static extern int PCI2326_SaveParaString(IntPtr hDevice, String strParaName, String strParaVal);
 
         // PARAMETERS  hDevice, Device handle
         //             strParaName, Name
@@ -538,24 +538,21 @@ namespace Sys
         // RETURNS     Success TRUE,otherwise FALSE
 
         [DllImport("PCI2326_32.DLL")]
-        public static extern int PCI2326_LoadParaString(IntPtr hDevice, ref String strParaName, ref String strParaVal, ref String strDefaultVal);
+        public static extern int PCI2326_LoadParaString(IntPtr hDevice, String strParaName, System.Text.StringBuilder strParaVal, String strDefaultVal);
 
         #endregion Paramter I/O
 
         #region MISC API
 
         /// <summary>
-        /// Both strings are passed by value here, so any text the native side writes into them is
-        /// not seen by the caller.
+        /// The native side writes the function name and the message into the caller's two
+        /// StringBuilders.
         /// </summary>
         [DllImport("PCI2326_32.DLL")]
-        public static extern UInt32 PCI2326_GetLastErrorEx(String strFuncName, String strErrorMsg);
+        public static extern UInt32 PCI2326_GetLastErrorEx(System.Text.StringBuilder strFuncName, System.Text.StringBuilder strErrorMsg);
 
-        /// <summary>
-        /// Takes the function name by reference, unlike PCI2326_GetLastErrorEx.
-        /// </summary>
         [DllImport("PCI2326_32.DLL")]
-        public static extern int PCI2326_RemoveLastErrorEx(ref String strFuncName);
+        public static extern int PCI2326_RemoveLastErrorEx(String strFuncName);
 
         // PARAMETERS hDevice;
         // nTimeUs, Os delay time in US

@@ -42,84 +42,84 @@ Module PCI8502
     End Structure
 
     ''' <summary>
-    ''' The returned Integer is the value the other calls take as hDevice.
+    ''' The returned IntPtr is the value the other calls take as hDevice.
     ''' </summary>
-    Declare Function PCI8502_CreateDevice Lib "PCI8502_64" (ByVal DeviceLgcID As Integer) As Integer
+    Declare Function PCI8502_CreateDevice Lib "PCI8502_64" (ByVal DeviceLgcID As Integer) As IntPtr
 
-    Declare Function PCI8502_GetDeviceCount Lib "PCI8502_64" (ByVal hDevice As Integer) As Short
+    Declare Function PCI8502_GetDeviceCount Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Short
 
-    Declare Function PCI8502_ListDeviceDlg Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8502_ListDeviceDlg Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
 
-    Declare Function PCI8502_ReleaseDevice Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8502_ReleaseDevice Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
 
-    Declare Function PCI8502_GetDDR2Length Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pulDDR2Length As UInteger) As Boolean
+    Declare Function PCI8502_GetDDR2Length Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pulDDR2Length As UInteger) As Boolean
 
-    Declare Function PCI8502_ADCalibration Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8502_ADCalibration Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
 
     ''' <summary>
     ''' Passed by reference, so the native code gets the address of the caller's structure, not a
     ''' copy.
     ''' </summary>
-    Declare Function PCI8502_InitDeviceAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8502_PARA_AD) As Boolean
+    Declare Function PCI8502_InitDeviceAD Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8502_PARA_AD) As Boolean
 
-    Declare Function PCI8502_StartDeviceAD Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8502_StartDeviceAD Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
 
-    Declare Function PCI8502_SetDeviceTrigAD Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
-    Declare Function PCI8502_GetDevStatusAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pADStatus As PCI8502_STATUS_AD) As Boolean
+    Declare Function PCI8502_SetDeviceTrigAD Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
+    Declare Function PCI8502_GetDevStatusAD Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pADStatus As PCI8502_STATUS_AD) As Boolean
 
     ''' <summary>
     ''' The UShort array is passed as a pointer to its first element, so samples land directly in
     ''' the caller's array. Allocate it before the call with at least nReadSizeWords elements.
     ''' </summary>
-    Declare Function PCI8502_ReadDeviceAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal ADBuffer() As UShort, ByVal nReadSizeWords As Integer, ByVal ulStartAddr As Integer, ByRef nRetSizeWords As Long) As Boolean
+    Declare Function PCI8502_ReadDeviceAD Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal ADBuffer() As UShort, ByVal nReadSizeWords As Integer, ByVal ulStartAddr As Integer, ByRef nRetSizeWords As Long) As Boolean
 
-    Declare Function PCI8502_StopDeviceAD Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8502_StopDeviceAD Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
 
-    Declare Function PCI8502_ReleaseDeviceAD Lib "PCI8502_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8502_ReleaseDeviceAD Lib "PCI8502_64" (ByVal hDevice As IntPtr) As Boolean
 
-    Declare Function PCI8502_SaveParaAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8502_PARA_AD) As Boolean
+    Declare Function PCI8502_SaveParaAD Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8502_PARA_AD) As Boolean
 
     ''' <summary>
     ''' Passed by reference, so the native side can write into the caller's structure.
     ''' </summary>
-    Declare Function PCI8502_LoadParaAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8502_PARA_AD) As Boolean
+    Declare Function PCI8502_LoadParaAD Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8502_PARA_AD) As Boolean
 
-    Declare Function PCI8502_ResetParaAD Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8502_PARA_AD) As Boolean
+    Declare Function PCI8502_ResetParaAD Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8502_PARA_AD) As Boolean
 
 
-    Declare Function PCI8502_GetDeviceBar Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pulPCIBar As Long) As Boolean
+    Declare Function PCI8502_GetDeviceBar Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pulPCIBar As Long) As Boolean
 
-    Declare Function PCI8502_GetDevVersion Lib "PCI8502_64" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
+    Declare Function PCI8502_GetDevVersion Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 
-    Declare Function PCI8502_WriteRegisterByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8502_WriteRegisterByte Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
 
-    Declare Function PCI8502_WriteRegisterWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
-    Declare Function PCI8502_WriteRegisterUInt32 Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8502_WriteRegisterWord Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Declare Function PCI8502_WriteRegisterUInt32 Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     ''' <summary>
     ''' Register and port reads return the value itself with no success flag, so a failed read
     ''' cannot be told apart from a real value.
     ''' </summary>
-    Declare Function PCI8502_ReadRegisterByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
+    Declare Function PCI8502_ReadRegisterByte Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
 
-    Declare Function PCI8502_ReadRegisterWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
+    Declare Function PCI8502_ReadRegisterWord Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
 
-    Declare Function PCI8502_WriteRegisterULong Lib "PCI8502_64" Alias "PCI8502_ReadRegisterULong" (ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
+    Declare Function PCI8502_WriteRegisterULong Lib "PCI8502_64" Alias "PCI8502_ReadRegisterULong" (ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
 
-    Declare Function PCI8502_WritePortByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8502_WritePortByte Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
 
-    Declare Function PCI8502_WritePortWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
-    Declare Function PCI8502_WritePortUInt32 Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8502_WritePortWord Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Declare Function PCI8502_WritePortUInt32 Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
 
 
-    Declare Function PCI8502_ReadPortByte Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As Byte
+    Declare Function PCI8502_ReadPortByte Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As Byte
 
-    Declare Function PCI8502_ReadPortWord Lib "PCI8502_64" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UShort
+    Declare Function PCI8502_ReadPortWord Lib "PCI8502_64" (ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UShort
 
-    Declare Function PCI8502_ReadRegisterULong Lib "PCI8502_64" Alias "PCI8502_ReadPortULong" (ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
+    Declare Function PCI8502_ReadRegisterULong Lib "PCI8502_64" Alias "PCI8502_ReadPortULong" (ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
 
-    Declare Function PCI8502_CreateSystemEvent Lib "PCI8502_64" () As Integer
-    Declare Function PCI8502_ReleaseSystemEvent Lib "PCI8502_64" (ByVal hEvent As Integer) As Boolean
+    Declare Function PCI8502_CreateSystemEvent Lib "PCI8502_64" () As IntPtr
+    Declare Function PCI8502_ReleaseSystemEvent Lib "PCI8502_64" (ByVal hEvent As IntPtr) As Boolean
 
     ''' <summary>
     ''' These constants carry no declared type and take Integer from their literals, matching the

@@ -372,7 +372,7 @@ Module PCI8520
     '-
     '----------------------------------------------------------------------------
 
-    Public Declare Function PCI8532_CreateDevice Lib "PCI8532_64" (Optional ByVal DeviceID As Integer = 0) As Integer
+    Public Declare Function PCI8532_CreateDevice Lib "PCI8532_64" (Optional ByVal DeviceID As Integer = 0) As IntPtr
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_GetDeviceCount
@@ -383,7 +383,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'Check How many device integrated into system
     '************************************************/
-    Public Declare Function PCI8532_GetDeviceCount Lib "PCI8532_64" (ByVal hDevice As Integer) As Integer
+    Public Declare Function PCI8532_GetDeviceCount Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Integer
 
     '----------------------------------------------------------------------------
     '- Name: GetDeviceCurrentID
@@ -392,7 +392,7 @@ Module PCI8520
     '-		
     '-
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_GetDeviceCurrentID Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef DeviceLgcID As Integer, ByRef DevicePhysID As Integer) As Boolean
+    Public Declare Function PCI8532_GetDeviceCurrentID Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef DeviceLgcID As Integer, ByRef DevicePhysID As Integer) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ListDeviceDlg
     '- Notes: Control Dialog to manage devices
@@ -400,7 +400,7 @@ Module PCI8520
     '-
     '-
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ListDeviceDlg Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_ListDeviceDlg Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
 
 
     '----------------------------------------------------------------------------
@@ -412,7 +412,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'should called, as application terminated
     '************************************************/
-    Declare Function PCI8532_ReleaseDevice Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Declare Function PCI8532_ReleaseDevice Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ADCalibration
     '- Notes: A/D校准，必须在内部信号调整A/D之前调用该函数
@@ -422,7 +422,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'MUST be called before A/D and after CreateDevice
     '************************************************/
-    Public Declare Function PCI8532_ADCalibration Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_ADCalibration Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_InitDeviceAD
     '- Notes: 设置A/D工作模式，参数设置，必须在A/D开始之前
@@ -435,7 +435,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'Set Device Operation Mode and PreSet Some Parameters
     '************************************************/
-    Public Declare Function PCI8532_InitDeviceAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Public Declare Function PCI8532_InitDeviceAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8532_PARA_AD) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_StartDeviceAD
@@ -450,7 +450,7 @@ Module PCI8520
     '-
     'Start-Up important A/D
     '************************************************/
-    Public Declare Function PCI8532_StartDeviceAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_StartDeviceAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_SetDeviceTrigAD
@@ -462,7 +462,7 @@ Module PCI8520
     '-
     '- 输出参数：          False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_SetDeviceTrigAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_SetDeviceTrigAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_GetDevStatusAD
@@ -476,7 +476,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'Check Multiple Status Bits
     '************************************************/
-    Public Declare Function PCI8532_GetDevStatusAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pADStatus As PCI8532_STATUS_AD) As Boolean
+    Public Declare Function PCI8532_GetDevStatusAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pADStatus As PCI8532_STATUS_AD) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadDeviceProAD
@@ -489,7 +489,7 @@ Module PCI8520
     '-
     '- 输出参数:     nRetSizeWords--实际采集的数据数目  False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadDeviceProAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByVal pADBuffer() As UShort, ByVal nReadSizeWords As UInteger, ByRef nRetSizeWords As Integer) As Boolean
+    Public Declare Function PCI8532_ReadDeviceProAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pADBuffer() As UShort, ByVal nReadSizeWords As UInteger, ByRef nRetSizeWords As Integer) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_StopDeviceAD
     '- Notes: 停止采集
@@ -500,7 +500,7 @@ Module PCI8520
     '-
     '- 输出参数：          False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_StopDeviceAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_StopDeviceAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: ReleaseDeviceAD
     '- Notes: 结束AD，释放内存
@@ -512,7 +512,7 @@ Module PCI8520
     '- 输出参数：          False---失败；         True--成功。
     '----------------------------------------------------------------------------
     '-
-    Public Declare Function PCI8532_ReleaseDeviceAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_ReleaseDeviceAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_InitDeviceDmaAD
     '- Notes: 设置DMA工作模式，设置参数，在DMA开始之前调用
@@ -528,7 +528,7 @@ Module PCI8520
     '
     'Config Device and Set Some Parameters
     '************************************************/
-    Public Declare Function PCI8532_InitDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByVal hDmaEvent As Integer, ByVal ADBuffer(,) As UShort, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Public Declare Function PCI8532_InitDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer(,) As UShort, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_StartDeviceDmaAD
     '- Notes: 开始DMA
@@ -541,7 +541,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'Start-Up important A/D
     '************************************************/
-    Public Declare Function PCI8532_StartDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_StartDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_GetDevStatusDmaAD
     '- Notes: 查询DMA状态信息
@@ -554,7 +554,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'Need Loop Pool this Routine
     '************************************************/
-    Public Declare Function PCI8532_GetDevStatusDmaAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pDMAStatus As PCI8532_STATUS_DMA) As Boolean
+    Public Declare Function PCI8532_GetDevStatusDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pDMAStatus As PCI8532_STATUS_DMA) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_SetDevStatusDmaAD
     '- Notes:当缓冲溢出，清除缓冲内容
@@ -565,7 +565,7 @@ Module PCI8520
     '-
     '- 输出参数：          False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_SetDevStatusDmaAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByVal iClrBufferID As Integer) As Boolean
+    Public Declare Function PCI8532_SetDevStatusDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal iClrBufferID As Integer) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_StopDeviceDmaAD
     '- Notes: 结束DMA传输
@@ -578,7 +578,7 @@ Module PCI8520
     '----------------------------------------------------------------------------
     'Stop or Reset Device Action
     '************************************************/
-    Public Declare Function PCI8532_StopDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_StopDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReleaseDeviceDmaAD
     '- Notes: 释放DMA内存
@@ -590,7 +590,7 @@ Module PCI8520
     '- 输出参数：          False---失败；         True--成功。
     '----------------------------------------------------------------------------
     '
-    Public Declare Function PCI8532_ReleaseDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As Integer) As Boolean
+    Public Declare Function PCI8532_ReleaseDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_SaveParaAD
     '- Notes: 保存A/D参数设置
@@ -602,7 +602,7 @@ Module PCI8520
     '- 输出参数：           False---失败；         True--成功。
     '----------------------------------------------------------------------------
     '
-    Public Declare Function PCI8532_SaveParaAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Public Declare Function PCI8532_SaveParaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8532_PARA_AD) As Boolean
     '----------------------------------------------------------------------------
     '- Name:  PCI8532_LoadParaAD
     '- Notes: 载入A/D参数设置，使用用户设置要在调用SaveParaAD之后
@@ -614,7 +614,7 @@ Module PCI8520
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
     '
-    Public Declare Function PCI8532_LoadParaAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Public Declare Function PCI8532_LoadParaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8532_PARA_AD) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ResetParaAD
     '- Notes: 恢复A/D默认设置
@@ -626,7 +626,7 @@ Module PCI8520
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
     '-
-    Public Declare Function PCI8532_ResetParaAD Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Public Declare Function PCI8532_ResetParaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pADPara As PCI8532_PARA_AD) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_GetDeviceBar
     '- Notes:   Copy Bar Port Addresses to applicaiton layer
@@ -638,7 +638,7 @@ Module PCI8520
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
 
-    Public Declare Function PCI8532_GetDeviceBar Lib "PCI8532_64" (ByVal hDevice As Integer, ByVal pbPCIBar() As Byte) As Boolean
+    Public Declare Function PCI8532_GetDeviceBar Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As Byte) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_GetDevVersion
@@ -651,7 +651,7 @@ Module PCI8520
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
     '-
-    Public Declare Function PCI8532_GetDevVersion Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
+    Public Declare Function PCI8532_GetDevVersion Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WriteRegisterByte
     '- Notes: 向PCI寄存器写入半字节
@@ -662,7 +662,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WriteRegisterByte Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8532_WriteRegisterByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WriteRegisterWord
     '- Notes: 向PCI寄存器写入一个字节
@@ -673,7 +673,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WriteRegisterWord Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI8532_WriteRegisterWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WriteRegisterULong
@@ -686,7 +686,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WriteRegisterULong Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI8532_WriteRegisterULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadRegisterByte
@@ -698,7 +698,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadRegisterByte Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As Byte
+    Public Declare Function PCI8532_ReadRegisterByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As Byte
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadRegisterWord
     '- Notes: 读取PCI寄存器一个字节
@@ -709,7 +709,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadRegisterWord Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UShort
+    Public Declare Function PCI8532_ReadRegisterWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UShort
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadRegisterULong
     '- Notes: 读取PCI寄存器一个字
@@ -720,7 +720,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadRegisterULong Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UInteger
+    Public Declare Function PCI8532_ReadRegisterULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UInteger
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WritePortByte
     '- Notes: 向PCI端口写入一个半字节
@@ -731,7 +731,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WritePortByte Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8532_WritePortByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WritePortWord
     '- Notes: 向PCI端口写入一个字节
@@ -742,7 +742,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WritePortWord Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI8532_WritePortWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WritePortULong
@@ -754,7 +754,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WritePortULong Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI8532_WritePortULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadPortByte
     '- Notes: 读取PCI端口半字节
@@ -765,7 +765,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadPortByte Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As Byte
+    Public Declare Function PCI8532_ReadPortByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As Byte
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadPortWord
     '- Notes: 读取PCI端口一个字节
@@ -776,7 +776,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadPortWord Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UShort
+    Public Declare Function PCI8532_ReadPortWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UShort
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadPortULong
     '- Notes: 读取PCI端口一个字
@@ -787,7 +787,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadPortULong Lib "PCI8532_64" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UInteger
+    Public Declare Function PCI8532_ReadPortULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UInteger
     '----------------------------------------------------------------------------
     '- Name: PCI8532_CreateSystemEvent
     '- Notes: 创建事件
@@ -797,7 +797,7 @@ Module PCI8520
     '-
     '- 输出参数：             事件句柄
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_CreateSystemEvent Lib "PCI8532_64" () As Integer
+    Public Declare Function PCI8532_CreateSystemEvent Lib "PCI8532_64" () As IntPtr
     '----------------------------------------------------------------------------
     '- Name:  PCI8532_ReleaseSystemEvent
     '- Notes: 释放事件
@@ -807,7 +807,7 @@ Module PCI8520
     '-
     '----------------------------------------------------------------------------
     '
-    Declare Function PCI8532_ReleaseSystemEvent Lib "PCI8532_64" (ByVal hEvent As Integer) As Integer
+    Declare Function PCI8532_ReleaseSystemEvent Lib "PCI8532_64" (ByVal hEvent As IntPtr) As Integer
 
 #End If
 End Module

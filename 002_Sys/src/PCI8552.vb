@@ -94,7 +94,7 @@ Friend Module PCI8552
     '           0:   Failure
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_CreateDevice(ByVal DeviceLgcID As Integer) As Integer
+    Public Function PCI8552_CreateDevice(ByVal DeviceLgcID As Integer) As IntPtr
     End Function
 
     '/***************************************************************************** 
@@ -106,7 +106,7 @@ Friend Module PCI8552
     '  INT16: Number of devices 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_GetDeviceCount(ByVal hDevice As Integer) As Short
+    Public Function PCI8552_GetDeviceCount(ByVal hDevice As IntPtr) As Short
     End Function
 
     '/***************************************************************************** 
@@ -122,7 +122,7 @@ Friend Module PCI8552
     ''debugging interface link to check the status of the card 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ListDeviceDlg(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_ListDeviceDlg(ByVal hDevice As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -135,7 +135,7 @@ Friend Module PCI8552
     '  FALSE    Failure 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReleaseDevice(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_ReleaseDevice(ByVal hDevice As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -147,7 +147,7 @@ Friend Module PCI8552
     '  UINT32:  ulDDR2Length  DDR2 size 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_GetDDR2Length(ByVal hDevice As Integer, ByRef pulDDR2Length As UInteger) As Boolean
+    Public Function PCI8552_GetDDR2Length(ByVal hDevice As IntPtr, ByRef pulDDR2Length As UInteger) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -162,7 +162,7 @@ Friend Module PCI8552
     ''PCI8552_ADCalibration 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ADCalibration(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_ADCalibration(ByVal hDevice As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -178,7 +178,7 @@ Friend Module PCI8552
 
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_InitDeviceAD(ByVal hDevice As Integer, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
+    Public Function PCI8552_InitDeviceAD(ByVal hDevice As IntPtr, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -192,7 +192,7 @@ Friend Module PCI8552
     '          FALSE    Start failed 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_StartDeviceAD(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_StartDeviceAD(ByVal hDevice As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -205,7 +205,7 @@ Friend Module PCI8552
     '      FALSE Failure 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_SetDeviceTrigAD(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_SetDeviceTrigAD(ByVal hDevice As IntPtr) As Boolean
     End Function
 
 
@@ -219,7 +219,7 @@ Friend Module PCI8552
     '          FALSE    Acquisition fails or the acquisition has not completed  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_GetDevStatusAD(ByVal hDevice As Integer, ByRef pADStatus As PCI8552.PCI8552_STATUS_AD) As Boolean
+    Public Function PCI8552_GetDevStatusAD(ByVal hDevice As IntPtr, ByRef pADStatus As PCI8552.PCI8552_STATUS_AD) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -235,7 +235,7 @@ Friend Module PCI8552
     '   BOOL:   TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadDeviceAD(ByVal hDevice As Integer, ByVal ADBuffer() As UShort, ByVal nReadSizeWords As Integer, ByVal ulStartAddr As Integer, ByRef nRetSizeWords As Long) As Boolean
+    Public Function PCI8552_ReadDeviceAD(ByVal hDevice As IntPtr, ByVal ADBuffer() As UShort, ByVal nReadSizeWords As Integer, ByVal ulStartAddr As Integer, ByRef nRetSizeWords As Long) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -249,7 +249,7 @@ Friend Module PCI8552
     '// Stop collecting data. 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_StopDeviceAD(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_StopDeviceAD(ByVal hDevice As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -263,7 +263,7 @@ Friend Module PCI8552
     '// Reset the AD can be reused 
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReleaseDeviceAD(ByVal hDevice As Integer) As Boolean
+    Public Function PCI8552_ReleaseDeviceAD(ByVal hDevice As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -277,7 +277,7 @@ Friend Module PCI8552
     '          FALSE  Failure  
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_SaveParaAD(ByVal hDevice As Integer, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
+    Public Function PCI8552_SaveParaAD(ByVal hDevice As IntPtr, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -291,7 +291,7 @@ Friend Module PCI8552
     '          FALSE   Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_LoadParaAD(ByVal hDevice As Integer, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
+    Public Function PCI8552_LoadParaAD(ByVal hDevice As IntPtr, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -305,7 +305,7 @@ Friend Module PCI8552
     '          FALSE   Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ResetParaAD(ByVal hDevice As Integer, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
+    Public Function PCI8552_ResetParaAD(ByVal hDevice As IntPtr, ByRef pADPara As PCI8552.PCI8552_PARA_AD) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -317,7 +317,7 @@ Friend Module PCI8552
     '   BOOL:   TRUE   Non-zero: Linear address 0: failure  
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_GetDeviceBar(ByVal hDevice As Integer, ByVal pulPCIBar() As IntPtr) As Boolean
+    Public Function PCI8552_GetDeviceBar(ByVal hDevice As IntPtr, ByVal pulPCIBar() As IntPtr) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -331,7 +331,7 @@ Friend Module PCI8552
     '   BOOL:   TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_GetDevVersion(ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
+    Public Function PCI8552_GetDevVersion(ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -346,7 +346,7 @@ Friend Module PCI8552
     ' BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterByte(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Function PCI8552_WriteRegisterByte(ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -361,7 +361,7 @@ Friend Module PCI8552
     '   BOOL:    TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterWord(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Function PCI8552_WriteRegisterWord(ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -376,7 +376,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterUInt32(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Function PCI8552_WriteRegisterUInt32(ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
     End Function
 
     '/***************************************************************************** 
@@ -390,7 +390,7 @@ Friend Module PCI8552
     '   — UINT8:           Register value
     '****************************************************************************/
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadRegisterByte(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
+    Public Function PCI8552_ReadRegisterByte(ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
     End Function
 
     '/***************************************************************************** 
@@ -404,7 +404,7 @@ Friend Module PCI8552
     '   UINT16: Register values
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadRegisterWord(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
+    Public Function PCI8552_ReadRegisterWord(ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
     End Function
 
     '/***************************************************************************** 
@@ -418,7 +418,7 @@ Friend Module PCI8552
     '   UINT32: Register values
     '****************************************************************************/ 
     <DllImport("PCI8552_64", EntryPoint:="PCI8552_ReadRegisterULong", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WriteRegisterULong(ByVal hDevice As Integer, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
+    Public Function PCI8552_WriteRegisterULong(ByVal hDevice As IntPtr, ByVal LinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
     End Function
 
     '/***************************************************************************** 
@@ -433,7 +433,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WritePortByte(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Function PCI8552_WritePortByte(ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
     End Function
 
     '    /*****************************************************************************
@@ -448,7 +448,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WritePortWord(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Function PCI8552_WritePortWord(ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
     End Function
 
     '        /*****************************************************************************
@@ -463,7 +463,7 @@ Friend Module PCI8552
     '  BOOL: TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_WritePortUInt32(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Function PCI8552_WritePortUInt32(ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
     End Function
 
     '        /*****************************************************************************
@@ -476,7 +476,7 @@ Friend Module PCI8552
     '  port value
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadPortByte(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As Byte
+    Public Function PCI8552_ReadPortByte(ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As Byte
     End Function
 
     '        /*****************************************************************************
@@ -489,7 +489,7 @@ Friend Module PCI8552
     '  port value
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadPortWord(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UShort
+    Public Function PCI8552_ReadPortWord(ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UShort
     End Function
 
     '        /*****************************************************************************
@@ -502,7 +502,7 @@ Friend Module PCI8552
     '  port value
     '****************************************************************************/ 
     <DllImport("PCI8552_64", EntryPoint:="PCI8552_ReadPortULong", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReadRegisterULong(ByVal hDevice As Integer, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
+    Public Function PCI8552_ReadRegisterULong(ByVal hDevice As IntPtr, ByVal nPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
     End Function
 
     '        /*****************************************************************************
@@ -515,7 +515,7 @@ Friend Module PCI8552
     '  	// Returns the event handle for the notification function call. 
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_CreateSystemEvent() As Integer
+    Public Function PCI8552_CreateSystemEvent() As IntPtr
     End Function
 
     '        /*****************************************************************************
@@ -527,7 +527,7 @@ Friend Module PCI8552
     '  BOOL:  TRUE   Success FALSE Failure  
     '****************************************************************************/ 
     <DllImport("PCI8552_64", CharSet:=CharSet.Ansi, ExactSpelling:=True, SetLastError:=True)> _
-    Public Function PCI8552_ReleaseSystemEvent(ByVal hEvent As Integer) As Boolean
+    Public Function PCI8552_ReleaseSystemEvent(ByVal hEvent As IntPtr) As Boolean
     End Function
 #End Region
 

@@ -238,101 +238,101 @@ Module PCI8603_64
 	''' library surfaces then as DllNotFoundException, not at startup. The returned value is the
 	''' hDevice passed to every other device call.
 	''' </summary>
-	Public Declare Function PCI8603_CreateDevice Lib "PCI8603_64"  (ByVal DeviceLgcID As Integer) As Integer
-	Public Declare Function PCI8603_CreateDeviceEx Lib "PCI8603_64"  (ByVal DevicePhysID As Integer) As Integer
+	Public Declare Function PCI8603_CreateDevice Lib "PCI8603_64"  (ByVal DeviceLgcID As Integer) As IntPtr
+	Public Declare Function PCI8603_CreateDeviceEx Lib "PCI8603_64"  (ByVal DevicePhysID As Integer) As IntPtr
 	
-	Public Declare Function PCI8603_GetDeviceCount Lib "PCI8603_64"  (ByVal hDevice As Integer) As Integer
-	Public Declare Function PCI8603_GetDeviceCurrentID Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef DeviceLgcID As Integer, ByRef DevicePhysID As Integer) As Boolean
+	Public Declare Function PCI8603_GetDeviceCount Lib "PCI8603_64"  (ByVal hDevice As IntPtr) As Integer
+	Public Declare Function PCI8603_GetDeviceCurrentID Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef DeviceLgcID As Integer, ByRef DevicePhysID As Integer) As Boolean
 	
-	Public Declare Function PCI8603_ListDeviceDlg Lib "PCI8603_64"  (ByVal hDevice As Integer) As Boolean
-	Public Declare Function PCI8603_ReleaseDevice Lib "PCI8603_64"  (ByVal hDevice As Integer) As Boolean
+	Public Declare Function PCI8603_ListDeviceDlg Lib "PCI8603_64"  (ByVal hDevice As IntPtr) As Boolean
+	Public Declare Function PCI8603_ReleaseDevice Lib "PCI8603_64"  (ByVal hDevice As IntPtr) As Boolean
 	
-	Public Declare Function PCI8603_GetDevTriggerPos Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef nTriggerPos As Integer) As Boolean
-	Public Declare Function PCI8603_InitDeviceAD Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pADPara As PCI8603_PARA_AD) As Boolean
-	Public Declare Function PCI8603_StartDeviceAD Lib "PCI8603_64"  (ByVal hDevice As Integer) As Boolean
+	Public Declare Function PCI8603_GetDevTriggerPos Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef nTriggerPos As Integer) As Boolean
+	Public Declare Function PCI8603_InitDeviceAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pADPara As PCI8603_PARA_AD) As Boolean
+	Public Declare Function PCI8603_StartDeviceAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr) As Boolean
 	''' <summary>
 	''' The array reaches the library as a pointer to its first element with no length. It must hold
 	''' at least nReadSizeWords elements, here and in the two reads below. nRetSizeWords is written
 	''' back by the library through ByRef.
 	''' </summary>
-	Public Declare Function PCI8603_ReadDeviceProAD_Npt Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal ADBuffer() As UInteger, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Boolean
-	Public Declare Function PCI8603_GetDevStatusAD Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pADStatus As PCI8603_STATUS_AD) As Boolean
-	Public Declare Function PCI8603_ReadDeviceProAD_Half Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal ADBuffer() As UInteger, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Boolean
-	Public Declare Function PCI8603_ReadDeviceDmaAD Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal ADBuffer() As UInteger, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Boolean
-	Public Declare Function PCI8603_StopDeviceAD Lib "PCI8603_64"  (ByVal hDevice As Integer) As Boolean
-	Public Declare Function PCI8603_ReleaseDeviceAD Lib "PCI8603_64"  (ByVal hDevice As Integer) As Boolean
+	Public Declare Function PCI8603_ReadDeviceProAD_Npt Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal ADBuffer() As UInteger, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Boolean
+	Public Declare Function PCI8603_GetDevStatusAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pADStatus As PCI8603_STATUS_AD) As Boolean
+	Public Declare Function PCI8603_ReadDeviceProAD_Half Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal ADBuffer() As UInteger, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Boolean
+	Public Declare Function PCI8603_ReadDeviceDmaAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal ADBuffer() As UInteger, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Boolean
+	Public Declare Function PCI8603_StopDeviceAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr) As Boolean
+	Public Declare Function PCI8603_ReleaseDeviceAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr) As Boolean
 	
-	Public Declare Function PCI8603_SaveParaAD Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pADPara As PCI8603_PARA_AD) As Boolean
-	Public Declare Function PCI8603_LoadParaAD Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pADPara As PCI8603_PARA_AD) As Boolean
-	Public Declare Function PCI8603_ResetParaAD Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pADPara As PCI8603_PARA_AD) As Boolean
+	Public Declare Function PCI8603_SaveParaAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pADPara As PCI8603_PARA_AD) As Boolean
+	Public Declare Function PCI8603_LoadParaAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pADPara As PCI8603_PARA_AD) As Boolean
+	Public Declare Function PCI8603_ResetParaAD Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pADPara As PCI8603_PARA_AD) As Boolean
 	
-	Public Declare Function PCI8603_SetDevTrigLevelDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal fTrigLevelVolt As Double) As Boolean
+	Public Declare Function PCI8603_SetDevTrigLevelDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal fTrigLevelVolt As Double) As Boolean
 	''' <summary>
 	''' Apart from the trigger level above, the DA calls take nDAChannel. Frequency, segments,
 	''' enabling and status are therefore handled per output channel.
 	''' </summary>
-	Public Declare Function PCI8603_SetDevFrequencyDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nFrequency As Integer, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_SetDevFrequencyDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nFrequency As Integer, ByVal nDAChannel As Integer) As Boolean
 	
-	Public Declare Function PCI8603_ReadSegmentInfo Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal SegmentCount As Integer, ByRef SegmentInfo As PCI8603_SEGMENT_INFO, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_InitDeviceDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal SegmentCount As Integer, ByRef SegmentInfo As PCI8603_SEGMENT_INFO, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_ReadSegmentInfo Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal SegmentCount As Integer, ByRef SegmentInfo As PCI8603_SEGMENT_INFO, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_InitDeviceDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal SegmentCount As Integer, ByRef SegmentInfo As PCI8603_SEGMENT_INFO, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
 	''' <summary>
 	''' DABuffer is passed like the AD buffers, as a bare pointer with no length. It must cover
 	''' every word the call reads or writes. Offsets and sizes are counted in 16-bit words, the
 	''' width of Short.
 	''' </summary>
-	Public Declare Function PCI8603_WriteDeviceBulkDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal DABuffer() As Short, ByVal nWriteOffsetWords As Integer, ByVal nWriteSizeWords As Integer, ByRef nRetSizeWords As Integer, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_ReadDeviceBulkDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal DABuffer() As Short, ByVal nReadOffsetWords As Integer, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_EnableDeviceDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_WriteDeviceBulkDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal DABuffer() As Short, ByVal nWriteOffsetWords As Integer, ByVal nWriteSizeWords As Integer, ByRef nRetSizeWords As Integer, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_ReadDeviceBulkDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal DABuffer() As Short, ByVal nReadOffsetWords As Integer, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_EnableDeviceDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nDAChannel As Integer) As Boolean
 	''' <summary>
 	''' The Boolean argument is marshaled as a 4-byte Win32 BOOL, as are the Boolean results of
 	''' every declaration here.
 	''' </summary>
-	Public Declare Function PCI8603_SetDeviceTrigDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal bSetSyncTrig As Boolean, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_GetDevStatusDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pDAStatus As PCI8603_STATUS_DA, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_DisableDeviceDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_ReleaseDeviceDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_SetDeviceTrigDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal bSetSyncTrig As Boolean, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_GetDevStatusDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pDAStatus As PCI8603_STATUS_DA, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_DisableDeviceDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_ReleaseDeviceDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nDAChannel As Integer) As Boolean
 	
-	Public Declare Function PCI8603_WriteDeviceOneDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal ulDataCode As Integer, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_WriteDeviceOneDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal ulDataCode As Integer, ByVal nDAChannel As Integer) As Boolean
 	
-	Public Declare Function PCI8603_SaveParaDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_LoadParaDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
-	Public Declare Function PCI8603_ResetParaDA Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_SaveParaDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_LoadParaDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
+	Public Declare Function PCI8603_ResetParaDA Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pDAPara As PCI8603_PARA_DA, ByVal nDAChannel As Integer) As Boolean
 	
 	''' <summary>
 	''' These byte arrays also arrive without a length. Size them for every line the library reads
 	''' or writes.
 	''' </summary>
-	Public Declare Function PCI8603_SetDeviceDO Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal bDOSts() As Byte) As Boolean
-	Public Declare Function PCI8603_GetDeviceDI Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal bDISts() As Byte) As Boolean
-	Public Declare Function PCI8603_RetDeviceDO Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal bDOSts() As Byte) As Boolean
+	Public Declare Function PCI8603_SetDeviceDO Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal bDOSts() As Byte) As Boolean
+	Public Declare Function PCI8603_GetDeviceDI Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal bDISts() As Byte) As Boolean
+	Public Declare Function PCI8603_RetDeviceDO Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal bDOSts() As Byte) As Boolean
 	
-	Public Declare Function PCI8603_GetDeviceAddr Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pbLinearAddr As Long, ByRef pbPhysAddr As Long, ByVal RegisterID As Integer) As Boolean
+	Public Declare Function PCI8603_GetDeviceAddr Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Long, ByRef pbPhysAddr As Long, ByVal RegisterID As Integer) As Boolean
 	''' <summary>
 	''' The BAR array is passed as a pointer with no length. It must be large enough for all values
 	''' the library fills in.
 	''' </summary>
-	Public Declare Function PCI8603_GetDeviceBar Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal pulPCIBar() As Integer) As Boolean
-	Public Declare Function PCI8603_GetDevVersion Lib "PCI8603_64"  (ByVal hDevice As Integer, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
+	Public Declare Function PCI8603_GetDeviceBar Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal pulPCIBar() As Integer) As Boolean
+	Public Declare Function PCI8603_GetDevVersion Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 	
-	Public Declare Function PCI8603_WriteRegisterByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Byte) As Boolean
-	Public Declare Function PCI8603_WriteRegisterWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
-	Public Declare Function PCI8603_WriteRegisterULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
-	Public Declare Function PCI8603_ReadRegisterByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Byte
-	Public Declare Function PCI8603_ReadRegisterWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Integer
-	Public Declare Function PCI8603_ReadRegisterULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Integer
+	Public Declare Function PCI8603_WriteRegisterByte Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Byte) As Boolean
+	Public Declare Function PCI8603_WriteRegisterWord Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
+	Public Declare Function PCI8603_WriteRegisterULong Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer, ByVal Value As Integer) As Boolean
+	Public Declare Function PCI8603_ReadRegisterByte Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Byte
+	Public Declare Function PCI8603_ReadRegisterWord Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Integer
+	Public Declare Function PCI8603_ReadRegisterULong Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal LinearAddr As Long, ByVal OffsetBytes As Integer) As Integer
 	
-	Public Declare Function PCI8603_WritePortByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
-	Public Declare Function PCI8603_WritePortWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Integer) As Boolean
-	Public Declare Function PCI8603_WritePortULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Integer) As Boolean
-	Public Declare Function PCI8603_ReadPortByte Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger) As Byte
-	Public Declare Function PCI8603_ReadPortWord Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger) As Integer
-	Public Declare Function PCI8603_ReadPortULong Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nPort As Integer, ByVal OffsetBytes As UInteger) As Integer
+	Public Declare Function PCI8603_WritePortByte Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+	Public Declare Function PCI8603_WritePortWord Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Integer) As Boolean
+	Public Declare Function PCI8603_WritePortULong Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nPort As Integer, ByVal OffsetBytes As UInteger, ByVal Value As Integer) As Boolean
+	Public Declare Function PCI8603_ReadPortByte Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nPort As Integer, ByVal OffsetBytes As UInteger) As Byte
+	Public Declare Function PCI8603_ReadPortWord Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nPort As Integer, ByVal OffsetBytes As UInteger) As Integer
+	Public Declare Function PCI8603_ReadPortULong Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nPort As Integer, ByVal OffsetBytes As UInteger) As Integer
 	
-	Public Declare Function PCI8603_CreateSystemEvent Lib "PCI8603_64"  ( ) As Integer
-	Public Declare Function PCI8603_ReleaseSystemEvent Lib "PCI8603_64"  (ByVal hEvent As Integer) As Boolean
+	Public Declare Function PCI8603_CreateSystemEvent Lib "PCI8603_64"  ( ) As IntPtr
+	Public Declare Function PCI8603_ReleaseSystemEvent Lib "PCI8603_64"  (ByVal hEvent As IntPtr) As Boolean
 	Public Declare Function PCI8603_kbhit Lib "PCI8603_64"  ( ) As Boolean
 	Public Declare Function PCI8603_getch Lib "PCI8603_64"  ( ) As Integer
 	
-	Public Declare Function PCI8603_DelayTimeUs Lib "PCI8603_64"  (ByVal hDevice As Integer, ByVal nTimeUs As Integer) As Boolean
+	Public Declare Function PCI8603_DelayTimeUs Lib "PCI8603_64"  (ByVal hDevice As IntPtr, ByVal nTimeUs As Integer) As Boolean
 End Module
 End Namespace

@@ -638,7 +638,7 @@ Module PCI8520
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
 
-    Public Declare Function PCI8532_GetDeviceBar Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As Byte) As Boolean
+    Public Declare Function PCI8532_GetDeviceBar Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPCIBar() As IntPtr) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_GetDevVersion
@@ -662,7 +662,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WriteRegisterByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8532_WriteRegisterByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WriteRegisterWord
     '- Notes: 向PCI寄存器写入一个字节
@@ -673,7 +673,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WriteRegisterWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI8532_WriteRegisterWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UShort) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WriteRegisterULong
@@ -686,7 +686,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WriteRegisterULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI8532_WriteRegisterULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadRegisterByte
@@ -698,7 +698,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadRegisterByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As Byte
+    Public Declare Function PCI8532_ReadRegisterByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadRegisterWord
     '- Notes: 读取PCI寄存器一个字节
@@ -709,7 +709,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadRegisterWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UShort
+    Public Declare Function PCI8532_ReadRegisterWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UShort
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadRegisterULong
     '- Notes: 读取PCI寄存器一个字
@@ -720,7 +720,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadRegisterULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UInteger
+    Public Declare Function PCI8532_ReadRegisterULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WritePortByte
     '- Notes: 向PCI端口写入一个半字节
@@ -731,7 +731,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WritePortByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Public Declare Function PCI8532_WritePortByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WritePortWord
     '- Notes: 向PCI端口写入一个字节
@@ -742,7 +742,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WritePortWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
+    Public Declare Function PCI8532_WritePortWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UShort) As Boolean
 
     '----------------------------------------------------------------------------
     '- Name: PCI8532_WritePortULong
@@ -754,7 +754,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_WritePortULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Public Declare Function PCI8532_WritePortULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadPortByte
     '- Notes: 读取PCI端口半字节
@@ -765,7 +765,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadPortByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As Byte
+    Public Declare Function PCI8532_ReadPortByte Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As Byte
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadPortWord
     '- Notes: 读取PCI端口一个字节
@@ -776,7 +776,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadPortWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UShort
+    Public Declare Function PCI8532_ReadPortWord Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As UShort
     '----------------------------------------------------------------------------
     '- Name: PCI8532_ReadPortULong
     '- Notes: 读取PCI端口一个字
@@ -787,7 +787,7 @@ Module PCI8520
     '-
     '- 输出参数：             False---失败；         True--成功。
     '----------------------------------------------------------------------------
-    Public Declare Function PCI8532_ReadPortULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UInteger
+    Public Declare Function PCI8532_ReadPortULong Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
     '----------------------------------------------------------------------------
     '- Name: PCI8532_CreateSystemEvent
     '- Notes: 创建事件

@@ -483,7 +483,7 @@ Module PCI8520
     '[In] hDevice Device Handle
     '[Out] pbPCIBar Acquired 4 BAR space
     'Return Value:Return TRUE to success, FALSE to failure
-    Declare Function PCI8532_GetDeviceBar Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPCIBar() As Byte) As Boolean
+    Declare Function PCI8532_GetDeviceBar Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPCIBar() As IntPtr) As Boolean
 
     '''4.Other functions'''
     'Description: Access FPGA version and PCI9056 version
@@ -502,7 +502,7 @@ Module PCI8520
     '[In] OffsetBytes pointer offset 
     '[In] Value Be written value 
     'Return: Returns TRUE to success, returns FALSE to fail
-    Declare Function PCI8532_WriteRegisterByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8532_WriteRegisterByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As Byte) As Boolean
 
     'Description: Writes a word memory space.
     'Parameter:
@@ -511,7 +511,7 @@ Module PCI8520
     '[In] OffsetBytes pointer offset 
     '[In] Value Be written value 
     'Return: Returns TRUE to success, returns FALSE to fail
-    Declare Function PCI8532_WriteRegisterWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UInt16) As Boolean
+    Declare Function PCI8532_WriteRegisterWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInt16) As Boolean
 
     'Description: Writes an uint memory space.
     'Parameter:
@@ -520,7 +520,7 @@ Module PCI8520
     '[In] OffsetBytes pointer offset 
     '[In] Value Be written value 
     'Return: Returns TRUE to success, returns FALSE to fail
-    Declare Function PCI8532_WriteRegisterULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8532_WriteRegisterULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     'Description: Reads a byte memory space.
     'Parameter:
@@ -528,7 +528,7 @@ Module PCI8520
     '[In] pbLinearAddr Space start address
     '[In] OffsetBytes pointer offset 
     'Return: Returns Readed value
-    Declare Function PCI8532_ReadRegisterByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As Byte
+    Declare Function PCI8532_ReadRegisterByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As Byte
 
     'Description: Reads a word memory space.
     'Parameter:
@@ -536,7 +536,7 @@ Module PCI8520
     '[In] pbLinearAddr Space start address
     '[In] OffsetBytes pointer offset 
     'Return: Returns Readed value
-    Declare Function PCI8532_ReadRegisterWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UInt16
+    Declare Function PCI8532_ReadRegisterWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInt16
 
     'Description: Reads a uint memory space.
     'Parameter:
@@ -544,7 +544,7 @@ Module PCI8520
     '[In] pbLinearAddr Space start address
     '[In] OffsetBytes pointer offset 
     'Return: Returns Readed value
-    Declare Function PCI8532_ReadRegisterULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbLinearAddr As Byte, ByVal OffsetBytes As UInteger) As UInteger
+    Declare Function PCI8532_ReadRegisterULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInteger) As UInteger
 
     'Description: Writes a byte port.
     'Parameter:
@@ -553,7 +553,7 @@ Module PCI8520
     '[In] offserBytes pointer offset 
     '[In] Value Be written value 
     'Return: Returns TRUE to success, FALSE to failure
-    Declare Function PCI8532_WritePortByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
+    Declare Function PCI8532_WritePortByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As Byte) As Boolean
 
     'Description: Writes a word port.
     'Parameter:
@@ -562,7 +562,7 @@ Module PCI8520
     '[In] offserBytes pointer offset 
     '[In] Value Be written value 
     'Return: Returns TRUE to success, FALSE to failure
-    Declare Function PCI8532_WritePortWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UInt16) As Boolean
+    Declare Function PCI8532_WritePortWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInt16) As Boolean
 
     'Description: Writes a uint port.
     'Parameter:
@@ -571,7 +571,7 @@ Module PCI8520
     '[In] offserBytes pointer offset 
     '[In] Value Be written value 
     'Return: Returns TRUE to success, FALSE to failure
-    Declare Function PCI8532_WritePortULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
+    Declare Function PCI8532_WritePortULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger, ByVal Value As UInteger) As Boolean
 
     'Description: Reads a byte port.
     'Parameter:
@@ -579,7 +579,7 @@ Module PCI8520
     '[In] pbPort Space start address
     '[In] offserBytes pointer offset 
     'Return: Returns The data read success, the read fails and returns 0xFF. Please note that the user may cause confusion, the readed FF is legal! It is recommended to use "iostat", to determine the read whether success
-    Declare Function PCI8532_ReadPortByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As Byte
+    Declare Function PCI8532_ReadPortByte Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As Byte
 
     'Description: Reads a word port.
     'Parameter:
@@ -587,7 +587,7 @@ Module PCI8520
     '[In] pbPort Space start address
     '[In] offserBytes pointer offset 
     'Return: Returns The data read success, the read failure returns 0xFFFF. Please note that the user may cause confusion, the readed FFFF is legal! It is recommended to use "iostat", to determine the read whether success
-    Declare Function PCI8532_ReadPortWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UInt16
+    Declare Function PCI8532_ReadPortWord Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As UInt16
 
 
     'Description: Reads a uint port.
@@ -596,7 +596,7 @@ Module PCI8520
     '[In] pbPort Space start address
     '[In] offserBytes pointer offset 
     'Return: Returns The data read success, the read failure returns 0xFFFFFFFF. Please note that the user may cause confusion, the readed FFFFFFFF is legal! It is recommended to use "iostat", to determine the read whether success
-    Declare Function PCI8532_ReadPortULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByRef pbPort As Byte, ByVal offserBytes As UInteger) As UInteger
+    Declare Function PCI8532_ReadPortULong Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal pbPort As IntPtr, ByVal offserBytes As UInteger) As UInteger
 
     '''''6.System EVENT
     'Description: Created system event notifications

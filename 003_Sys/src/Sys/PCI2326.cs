@@ -442,7 +442,7 @@ namespace Sys
         // RETURNS     NULL, Error; >0, File handle
 
         [DllImport("PCI2326_32.DLL")]
-        public static extern IntPtr PCI2326_CreateFileObject(IntPtr hDevice, ref String strFileName, int Mode);
+        public static extern IntPtr PCI2326_CreateFileObject(IntPtr hDevice, String strFileName, int Mode);
 
         // PARAMETERS  hFileObject, File handle;
         //             pDataBuffer, Write the buffer;
@@ -485,7 +485,7 @@ namespace Sys
         // RETURNS     Disk free bytes.
 
         [DllImport("PCI2326_32.DLL")]
-        public static extern int PCI2326_GetDiskFreeBytes(ref String strDiskName);
+        public static extern int PCI2326_GetDiskFreeBytes(String strDiskName);
 
         #endregion File I/O
 

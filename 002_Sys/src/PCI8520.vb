@@ -528,7 +528,7 @@ Module PCI8520
     '
     'Config Device and Set Some Parameters
     '************************************************/
-    Public Declare Function PCI8532_InitDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer(,) As UShort, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Public Declare Function PCI8532_InitDeviceDmaAD Lib "PCI8532_64" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer As IntPtr, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
     '----------------------------------------------------------------------------
     '- Name: PCI8532_StartDeviceDmaAD
     '- Notes: 开始DMA

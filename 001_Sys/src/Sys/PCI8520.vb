@@ -410,14 +410,14 @@ Module PCI8520
     '   Parameter:
     '       No.1: Device Handle
     '       No.2: DMA event handle
-    '       No.3: Data buffer
+    '       No.3: Address of the data buffer, which the caller keeps pinned until the DMA is released
     '       No.4: The number of words to read
     '       No.5: Segment count
     '       No.6: Segment size (words)
     '       No.7: AD Param
     '   Return Value:
     '       Return TRUE to success, FALSE to failure
-    Declare Function PCI8532_InitDeviceDmaAD Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal hDmaEvent As Integer, ByVal ADBuffer(,) As UInt16, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
+    Declare Function PCI8532_InitDeviceDmaAD Lib "PCI8532_32" (ByVal hDevice As Integer, ByVal hDmaEvent As Integer, ByVal ADBuffer As IntPtr, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As PCI8532_PARA_AD) As Boolean
 
     '   Description: AD Device Control
     '   Parameter:

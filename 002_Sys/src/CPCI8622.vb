@@ -42,11 +42,11 @@ Module CPCI8622
     Declare Function CPCI8622_ReleaseDeviceIntAD Lib "CPCI8622_64" (ByVal hDevice As IntPtr) As Boolean
 
     ''' <summary>
-    ''' .NET lays out ADBuffer(,) row by row, so the last index varies fastest in memory. The
-    ''' interop marshaler pins the array only for the duration of this call. nSegmentCount is
+    ''' ADBuffer is the address of a UShort(,) array, laid out row by row so the last index varies
+    ''' fastest, which the caller keeps pinned until the DMA is released. nSegmentCount is
     ''' bounded by CPCI8622_MAX_SEGMENT_COUNT.
     ''' </summary>
-    Declare Function CPCI8622_InitDeviceDmaAD Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer(,) As UShort,
+    Declare Function CPCI8622_InitDeviceDmaAD Lib "CPCI8622_64" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer As IntPtr,
                                                                      ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer,
                                                                      ByRef pADPara As CPCI8622_PARA_AD) As Boolean
     Declare Function CPCI8622_StartDeviceDmaAD Lib "CPCI8622_64" (ByVal hDevice As IntPtr) As Boolean

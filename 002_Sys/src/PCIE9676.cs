@@ -258,11 +258,12 @@ namespace  Sys
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
 		extern static public Int32 PCIE9676_ReleaseDeviceProAD( IntPtr hDevice );
 		/// <summary>
-		/// The buffer is a two-dimensional Int32 array passed as one flat block. hDmaEvent is
+		/// ADBuffer is the address of a two-dimensional Int32 array, one flat block that the caller
+		/// keeps pinned until the DMA is released. hDmaEvent is
 		/// expected to come from PCIE9676_CreateSystemEvent.
 		/// </summary>
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
-		extern static public Int32 PCIE9676_InitDeviceDmaAD( IntPtr hDevice, IntPtr hDmaEvent, [Out, MarshalAs(UnmanagedType.LPArray,SizeParamIndex =6 )] Int32[,] ADBuffer, Int32 nReadSizeWords, Int32 nSegmentCount, Int32 nSegmentSizeWords, ref PCIE9676_PARA_AD pADPara );		
+		extern static public Int32 PCIE9676_InitDeviceDmaAD( IntPtr hDevice, IntPtr hDmaEvent, IntPtr ADBuffer, Int32 nReadSizeWords, Int32 nSegmentCount, Int32 nSegmentSizeWords, ref PCIE9676_PARA_AD pADPara );		
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]
 		extern static public Int32 PCIE9676_StartDeviceDmaAD( IntPtr hDevice );
 		[DllImport("PCIE9676_64.DLL", CallingConvention = CallingConvention.StdCall)]

@@ -205,11 +205,12 @@ Module CPCI8622
         Public bBufferOverflow As Integer        ' ŒÇ¶îÄÚ»º³åÇøÒç³ö£¿
     End Structure
     ''' <summary>
-    ''' ADBuffer(,) is marshaled as one contiguous block with the last index varying fastest.
+    ''' ADBuffer is the address of a UShort(,) array, one contiguous block with the last index
+    ''' varying fastest, which the caller keeps pinned until the DMA is released.
     ''' Declared as (7, 1023), element (2, 5) sits at word 2 * 1024 + 5 = 2053. CPCI8622_STATUS_DMA
     ''' reports only 64 segments.
     ''' </summary>
-    Public Declare Function CPCI8622_InitDeviceDmaAD Lib "CPCI8622_32" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer(,) As UShort, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As CPCI8622_PARA_AD) As Boolean
+    Public Declare Function CPCI8622_InitDeviceDmaAD Lib "CPCI8622_32" (ByVal hDevice As IntPtr, ByVal hDmaEvent As IntPtr, ByVal ADBuffer As IntPtr, ByVal nReadSizeWords As Integer, ByVal nSegmentCount As Integer, ByVal nSegmentSizeWords As Integer, ByRef pADPara As CPCI8622_PARA_AD) As Boolean
     Public Declare Function CPCI8622_StartDeviceDmaAD Lib "CPCI8622_32" (ByVal hDevice As IntPtr) As Boolean
     Public Declare Function CPCI8622_GetDevStatusDmaAD Lib "CPCI8622_32" (ByVal hDevice As IntPtr, ByRef pDMAStatus As CPCI8622_STATUS_DMA) As Boolean
     Public Declare Function CPCI8622_SetDevStatusDmaAD Lib "CPCI8622_32" (ByVal hDevice As IntPtr, ByVal iClrBufferID As Integer) As Boolean

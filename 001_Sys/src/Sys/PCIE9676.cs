@@ -398,7 +398,7 @@ namespace Sys
 
 		/// <summary>Initialize AD_DMA device</summary>
 		/// <param name="hDmaEvent">DMA mode event handle</param>
-		/// <param name="ADBuffer">the AD buffer queue</param>
+		/// <param name="ADBuffer">the address of the AD buffer queue, an int[,] that the caller keeps pinned until the DMA is released</param>
 		/// <param name="nReadSizeWords">the AD data size</param>
 		/// <param name="nSegmentCount">the segment count in the AD data</param>
 		/// <param name="nSegmentSizeWords">the size of each segment</param>
@@ -410,7 +410,7 @@ namespace Sys
 		/// |-------------------------------nReadSizeWords-------------------------------------------------------------|
 		/// </remarks>
 		[DllImport("PCIE9676_32.DLL")]
-		public static extern int PCIE9676_InitDeviceDmaAD(IntPtr hDevice,IntPtr hDmaEvent,int[,] ADBuffer,int nReadSizeWords,
+		public static extern int PCIE9676_InitDeviceDmaAD(IntPtr hDevice,IntPtr hDmaEvent,IntPtr ADBuffer,int nReadSizeWords,
 			int nSegmentCount,int nSegmentSizeWords,ref PCIE9676_PARA_AD pADPara);
 
 		/// <summary>Start AD_DMA device</summary>

@@ -89,50 +89,50 @@ Module USB5935_64
     ''' <summary>
     ''' With no argument this opens logical device 0. CreateDeviceEx selects by physical ID instead.
     ''' </summary>
-    Declare Function USB5935_CreateDevice Lib "USB5935_64" Alias "USB5935_CreateDevice" (Optional ByVal DeviceLgcID As Integer = 0) As Integer
-    Declare Function USB5935_CreateDeviceEx Lib "USB5935_64" Alias "USB5935_CreateDeviceEx" (Optional ByVal DevicePhysID As Integer = 0) As Integer
-    Declare Function USB5935_GetDeviceCount Lib "USB5935_64" Alias "USB5935_GetDeviceCount" (ByVal hDevice As Integer) As Integer
-    Declare Function USB5935_GetDeviceCurrentID Lib "USB5935_64" Alias "USB5935_GetDeviceCurrentID" (ByVal hDevice As Integer, ByRef DeviceLgcID As Integer, ByRef DevicePhysID As Integer) As Integer
+    Declare Function USB5935_CreateDevice Lib "USB5935_64" Alias "USB5935_CreateDevice" (Optional ByVal DeviceLgcID As Integer = 0) As IntPtr
+    Declare Function USB5935_CreateDeviceEx Lib "USB5935_64" Alias "USB5935_CreateDeviceEx" (Optional ByVal DevicePhysID As Integer = 0) As IntPtr
+    Declare Function USB5935_GetDeviceCount Lib "USB5935_64" Alias "USB5935_GetDeviceCount" (ByVal hDevice As IntPtr) As Integer
+    Declare Function USB5935_GetDeviceCurrentID Lib "USB5935_64" Alias "USB5935_GetDeviceCurrentID" (ByVal hDevice As IntPtr, ByRef DeviceLgcID As Integer, ByRef DevicePhysID As Integer) As Integer
     Declare Function USB5935_ListDeviceDlg Lib "USB5935_64" Alias "USB5935_ListDeviceDlg" (ByVal [void] As Object) As Integer
 
-    Declare Function USB5935_ResetDevice Lib "USB5935_64" Alias "USB5935_ResetDevice" (ByVal hDevice As Integer) As Integer
-    Declare Function USB5935_ReleaseDevice Lib "USB5935_64" Alias "USB5935_ReleaseDevice" (ByVal hDevice As Integer) As Integer
+    Declare Function USB5935_ResetDevice Lib "USB5935_64" Alias "USB5935_ResetDevice" (ByVal hDevice As IntPtr) As Integer
+    Declare Function USB5935_ReleaseDevice Lib "USB5935_64" Alias "USB5935_ReleaseDevice" (ByVal hDevice As IntPtr) As Integer
 
     ' Interface functions for analog input --------------------------------------
-    Declare Function USB5935_InitDeviceAD Lib "USB5935_64" Alias "USB5935_InitDeviceAD" (ByVal hDevice As Integer, ByRef pADPara As USB5935_PARA_AD) As Integer
+    Declare Function USB5935_InitDeviceAD Lib "USB5935_64" Alias "USB5935_InitDeviceAD" (ByVal hDevice As IntPtr, ByRef pADPara As USB5935_PARA_AD) As Integer
     ''' <summary>
     ''' Sizes are counted in 16-bit words, not bytes. ADBuffer must already hold at least
     ''' nReadSizeWords elements, and nRetSizeWords reports how many were actually filled.
     ''' </summary>
-    Declare Function USB5935_ReadDeviceAD Lib "USB5935_64" Alias "USB5935_ReadDeviceAD" (ByVal hDevice As Integer, ByVal ADBuffer() As UInt16, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Integer
+    Declare Function USB5935_ReadDeviceAD Lib "USB5935_64" Alias "USB5935_ReadDeviceAD" (ByVal hDevice As IntPtr, ByVal ADBuffer() As UInt16, ByVal nReadSizeWords As Integer, ByRef nRetSizeWords As Integer) As Integer
 
-    Declare Function USB5935_ReleaseDeviceAD Lib "USB5935_64" Alias "USB5935_ReleaseDeviceAD" (ByVal hDevice As Integer) As Integer
+    Declare Function USB5935_ReleaseDeviceAD Lib "USB5935_64" Alias "USB5935_ReleaseDeviceAD" (ByVal hDevice As IntPtr) As Integer
 
-    Declare Function USB5935_SaveParaAD Lib "USB5935_64" Alias "USB5935_SaveParaAD" (ByVal hDevice As Integer, ByRef pADPara As USB5935_PARA_AD) As Integer
-    Declare Function USB5935_LoadParaAD Lib "USB5935_64" Alias "USB5935_LoadParaAD" (ByVal hDevice As Integer, ByRef pADPara As USB5935_PARA_AD) As Integer
-    Declare Function USB5935_ResetParaAD Lib "USB5935_64" Alias "USB5935_ResetParaAD" (ByVal hDevice As Integer, ByRef pADPara As USB5935_PARA_AD) As Integer
+    Declare Function USB5935_SaveParaAD Lib "USB5935_64" Alias "USB5935_SaveParaAD" (ByVal hDevice As IntPtr, ByRef pADPara As USB5935_PARA_AD) As Integer
+    Declare Function USB5935_LoadParaAD Lib "USB5935_64" Alias "USB5935_LoadParaAD" (ByVal hDevice As IntPtr, ByRef pADPara As USB5935_PARA_AD) As Integer
+    Declare Function USB5935_ResetParaAD Lib "USB5935_64" Alias "USB5935_ResetParaAD" (ByVal hDevice As IntPtr, ByRef pADPara As USB5935_PARA_AD) As Integer
 
     '----------------------- Interface functions for counter/timer  --------------------------------
 
-    Declare Function USB5935_InitDeviceCNT Lib "USB5935_64" Alias "USB5935_InitDeviceCNT" (ByVal hDevice As Integer, ByRef pCNTPara As USB5935_PARA_CNT) As Integer
-    Declare Function USB5935_SetLCLKFreqCNT Lib "USB5935_64" Alias "USB5935_SetLCLKFreqCNT" (ByVal hDevice As Integer, ByVal Frequency As Double) As UInteger
-    Declare Function USB5935_SetDeviceCNT Lib "USB5935_64" Alias "USB5935_SetDeviceCNT" (ByVal hDevice As Integer, ByVal CNTVal As UInteger, ByVal WidthVal As UInteger) As Integer
-    Declare Function USB5935_GetDeviceCNT Lib "USB5935_64" Alias "USB5935_GetDeviceCNT" (ByVal hDevice As Integer, ByRef pCNTVal As UInteger, ByRef pWidthVal As UInteger) As Integer
-    Declare Function USB5935_GetDevStatusCNT Lib "USB5935_64" Alias "USB5935_GetDevStatusCNT" (ByVal hDevice As Integer, ByRef bOverflow As Integer, ByRef bBufferRefresh As Integer, ByRef bBufferLost As Integer) As Integer
-    Declare Function USB5935_ClrDevStatusCNT Lib "USB5935_64" Alias "USB5935_ClrDevStatusCNT" (ByVal hDevice As Integer, ByVal bClrOverflow As Integer, ByVal bClrBufferRefresh As Integer, ByVal bClrBufferLost As Integer) As Integer
+    Declare Function USB5935_InitDeviceCNT Lib "USB5935_64" Alias "USB5935_InitDeviceCNT" (ByVal hDevice As IntPtr, ByRef pCNTPara As USB5935_PARA_CNT) As Integer
+    Declare Function USB5935_SetLCLKFreqCNT Lib "USB5935_64" Alias "USB5935_SetLCLKFreqCNT" (ByVal hDevice As IntPtr, ByVal Frequency As Double) As UInteger
+    Declare Function USB5935_SetDeviceCNT Lib "USB5935_64" Alias "USB5935_SetDeviceCNT" (ByVal hDevice As IntPtr, ByVal CNTVal As UInteger, ByVal WidthVal As UInteger) As Integer
+    Declare Function USB5935_GetDeviceCNT Lib "USB5935_64" Alias "USB5935_GetDeviceCNT" (ByVal hDevice As IntPtr, ByRef pCNTVal As UInteger, ByRef pWidthVal As UInteger) As Integer
+    Declare Function USB5935_GetDevStatusCNT Lib "USB5935_64" Alias "USB5935_GetDevStatusCNT" (ByVal hDevice As IntPtr, ByRef bOverflow As Integer, ByRef bBufferRefresh As Integer, ByRef bBufferLost As Integer) As Integer
+    Declare Function USB5935_ClrDevStatusCNT Lib "USB5935_64" Alias "USB5935_ClrDevStatusCNT" (ByVal hDevice As IntPtr, ByVal bClrOverflow As Integer, ByVal bClrBufferRefresh As Integer, ByVal bClrBufferLost As Integer) As Integer
 
-    Declare Function USB5935_ReleaseDeviceCNT Lib "USB5935_64" Alias "USB5935_ReleaseDeviceCNT" (ByVal hDevice As Integer) As Integer
+    Declare Function USB5935_ReleaseDeviceCNT Lib "USB5935_64" Alias "USB5935_ReleaseDeviceCNT" (ByVal hDevice As IntPtr) As Integer
 
     ''' <summary>
     ''' The array goes to the driver as a pointer to its first element. Allocate it before the call
     ''' so there is room for the states written back.
     ''' </summary>
-    Declare Function USB5935_GetDeviceDI Lib "USB5935_64" Alias "USB5935_GetDeviceDI" (ByVal hDevice As Integer, ByVal bDISts() As Byte) As Integer
-    Declare Function USB5935_SetDeviceDO Lib "USB5935_64" Alias "USB5935_SetDeviceDO" (ByVal hDevice As Integer, ByVal bDOSts As Byte()) As Integer
+    Declare Function USB5935_GetDeviceDI Lib "USB5935_64" Alias "USB5935_GetDeviceDI" (ByVal hDevice As IntPtr, ByVal bDISts() As Byte) As Integer
+    Declare Function USB5935_SetDeviceDO Lib "USB5935_64" Alias "USB5935_SetDeviceDO" (ByVal hDevice As IntPtr, ByVal bDOSts As Byte()) As Integer
 
     Declare Function USB5935_GetDevVersion Lib "USB5935_64" Alias "USB5935_GetDevVersion" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInteger, ByRef pulDriverVersion As UInteger) As Boolean
 
-    Declare Function USB5935_CreateFileObject Lib "USB5935_64" Alias "USB5935_CreateFileObject" (ByVal hDevice As IntPtr, ByVal strFileName As String, ByVal Mode As Integer) As Integer
+    Declare Function USB5935_CreateFileObject Lib "USB5935_64" Alias "USB5935_CreateFileObject" (ByVal hDevice As IntPtr, ByVal strFileName As String, ByVal Mode As Integer) As IntPtr
     ''' <summary>
     ''' Pass the first element of a UInt16 buffer. nWriteSizeBytes is twice the sample count, so 256
     ''' samples give 512.
@@ -148,10 +148,10 @@ Module USB5935_64
     Declare Function USB5935_ReleaseFile Lib "USB5935_64" Alias "USB5935_ReleaseFile" (ByVal hFileObject As IntPtr) As Boolean
     Declare Function USB5935_GetDiskFreeBytes Lib "USB5935_64" Alias "USB5935_GetDiskFreeBytes" (ByVal strDiskName As String) As UInteger
 
-    Declare Function USB5935_CreateSystemEvent Lib "USB5935_64" Alias "USB5935_CreateSystemEvent" (ByVal [void] As Object) As Integer
+    Declare Function USB5935_CreateSystemEvent Lib "USB5935_64" Alias "USB5935_CreateSystemEvent" (ByVal [void] As Object) As IntPtr
     Declare Function USB5935_ReleaseSystemEvent Lib "USB5935_64" Alias "USB5935_ReleaseSystemEvent" (ByVal hEvent As IntPtr) As Boolean
 
-    Declare Function USB5935_CreateVBThread Lib "USB5935_64" Alias "USB5935_CreateVBThread" (ByRef hThread As IntPtr, ByVal RoutineAddr As Integer) As Boolean
+    Declare Function USB5935_CreateVBThread Lib "USB5935_64" Alias "USB5935_CreateVBThread" (ByRef hThread As IntPtr, ByVal RoutineAddr As IntPtr) As Boolean
     Declare Function USB5935_TerminateVBThread Lib "USB5935_64" Alias "USB5935_TerminateVBThread" (ByVal hThread As IntPtr) As Boolean
 
     ''' <summary>

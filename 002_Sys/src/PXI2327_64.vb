@@ -56,19 +56,19 @@ Module PXI2327_64
 #End Region
 
 #Region "REG/PORT/Memory RW Access"
-    Declare Function PXI2327_GetDeviceAddr Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByRef LinearAddr As UInt32, ByRef PhysAddr As UInt32, ByVal RegisterID As Integer) As Boolean
+    Declare Function PXI2327_GetDeviceAddr Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByRef LinearAddr As IntPtr, ByRef PhysAddr As IntPtr, ByVal RegisterID As Integer) As Boolean
     Declare Function PXI2327_GetDevVersion Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByRef pulFmwVersion As UInt32, ByRef pulDriverVersion As UInt32) As Boolean
-    Declare Function PXI2327_WriteRegisterByte Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInt32, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
-    Declare Function PXI2327_WriteRegisterWord Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInt32, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
-    Declare Function PXI2327_WriteRegisterULong Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInt32, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
+    Declare Function PXI2327_WriteRegisterByte Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As Byte) As Boolean
+    Declare Function PXI2327_WriteRegisterWord Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As UInt16) As Boolean
+    Declare Function PXI2327_WriteRegisterULong Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32, ByVal Value As UInt32) As Boolean
 
     ''' <summary>
     ''' These reads return the value itself with no success flag, so a failed read cannot be told
     ''' apart from a real value.
     ''' </summary>
-    Declare Function PXI2327_ReadRegisterByte Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInt32, ByVal OffsetBytes As UInt32) As Byte
-    Declare Function PXI2327_ReadRegisterWord Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInt32, ByVal OffsetBytes As UInt32) As UInt16
-    Declare Function PXI2327_ReadRegisterULong Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As UInt32, ByVal OffsetBytes As UInt32) As UInt32
+    Declare Function PXI2327_ReadRegisterByte Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As Byte
+    Declare Function PXI2327_ReadRegisterWord Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As UInt16
+    Declare Function PXI2327_ReadRegisterULong Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal pbLinearAddr As IntPtr, ByVal OffsetBytes As UInt32) As UInt32
 
     Declare Function PXI2327_WritePortByte Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal nPort As UInt32, ByVal Value As Byte) As Boolean
     Declare Function PXI2327_WritePortWord Lib "PXI2327_64" (ByVal hDevice As IntPtr, ByVal nPort As UInt32, ByVal Value As UInt16) As Boolean
